@@ -101,10 +101,10 @@ Public Class DialogOutChart
         Next
 
         '後片付け
-        Marshal.ReleaseComObject(obk)
+        If Marshal.IsComObject(obk) Then Marshal.ReleaseComObject(obk)
 
         osh.Visible = True
-        Marshal.ReleaseComObject(osh)       'エクセル開放
+        If Marshal.IsComObject(osh) Then Marshal.ReleaseComObject(osh)       'エクセル開放
         ftmr.Stop()
         ' Setting DialogResult closes the modal progress dialog once all items are done.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -267,7 +267,7 @@ Public Class DialogOutChart
             End If
         End If
 
-        Marshal.ReleaseComObject(xlSheet)
+        If Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
     End Sub
 
     Private Sub SetWaveData(ByRef xlSheet As Microsoft.Office.Interop.Excel.Worksheet, ByVal wave As DefinitionOutput.U07WaveSpecAmpl, ByVal startIndex As Integer, ByVal endIndex As Integer)
@@ -378,7 +378,7 @@ Public Class DialogOutChart
                 xlSheet.Cells(1, 13).Clear()
         End Select
         xlchart.SeriesCollection(1).Name = xlSheet.Name
-        Marshal.ReleaseComObject(xlSheet)
+        If Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
     End Sub
 
     Private Sub SettingSpecChart(ByVal xlChart As Microsoft.Office.Interop.Excel.Chart, ByVal xName As String, ByVal yName As String, ByVal xmin As Single, ByVal xmax As Single)
@@ -489,7 +489,7 @@ Public Class DialogOutChart
                 xlSheet.Cells(1, 12).Clear()
         End Select
         xlchart.SeriesCollection(1).Name = xlSheet.Name
-        Marshal.ReleaseComObject(xlSheet)
+        If Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
     End Sub
 
     Private Sub SettingAmplChart(ByVal xlChart As Microsoft.Office.Interop.Excel.Chart, ByVal xName As String, ByVal yName As String)
@@ -658,7 +658,7 @@ Public Class DialogOutChart
                 xlSheet.Name &= "_" & xlSheet.Cells(1, 6).Text
         End Select
         xlchart.SeriesCollection(1).Name = xlSheet.Name
-        Marshal.ReleaseComObject(xlSheet)
+        If Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
     End Sub
 
     Private Sub MakeGraphMat(ByRef xlBook As Microsoft.Office.Interop.Excel.Workbook, ByVal mat As DefinitionOutput.U07Mat, ByVal nameNo As String, ByVal itemNo As String)
@@ -729,7 +729,7 @@ Public Class DialogOutChart
                 xlSheet.Cells(1, 12).Clear()
         End Select
         xlchart.SeriesCollection(1).Name = xlSheet.Name
-        Marshal.ReleaseComObject(xlSheet)
+        If Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
     End Sub
 
     Private Sub SettingMaxChart(ByVal xlChart As Microsoft.Office.Interop.Excel.Chart, ByVal xName As String, ByVal yName As String)
