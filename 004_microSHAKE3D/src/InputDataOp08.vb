@@ -91,7 +91,7 @@ Public Class InputDataOp08
 			Call AddCurveListItem(editedOp08.NSOILT, inputName)
 
 			' List items are 0-based while curves are 1-based.
-			Me.ListCurve.Items(.NSOILT - 1).Selected = True
+			Me.ListCurve.Items(CInt(.NSOILT) - 1).Selected = True
 			Me.ListCurve.Select()
 			AddHandler ListCurve.Click, AddressOf ListCurve_SelectedIndexChanged
 		End With

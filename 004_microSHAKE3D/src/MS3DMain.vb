@@ -103,7 +103,7 @@ Public Class MS3DMain
         End If
         ' The trial notice appears only when isTrial is set.
         If isTrial Is Nothing = False Then
-            ShowInfoMessageBox(MsgLoadTrialAPP)
+            ShowInfoMessageBox(My.Resources.msgLoadTrialAPP)
         End If
     End Sub
 

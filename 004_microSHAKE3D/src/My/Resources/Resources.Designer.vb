@@ -1603,6 +1603,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property strFENSABEX() As String
+            Get
+                Return ResourceManager.GetString("strFENSABEX", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property strFinalDampingConstant() As String
             Get
                 Return ResourceManager.GetString("strFinalDampingConstant", resourceCulture)
