@@ -385,7 +385,7 @@ Public Class MS3DMain
         ' Index 0 is skipped and entries with INWFLG 0 are ignored. Every other wave file must
         ' pass CheckWaveFile against inputDataFile.
         For i As Integer = 1 To inputData.op01.InWave.Length - 1
-            If inputData.op01.InWave(i).INWFLG = 0 Then Continue For
+            If Val(inputData.op01.InWave(i).INWFLG) = 0 Then Continue For
             If CheckWaveFile(inputData.op01.InWave(i).FNAME, inputDataFile) = False Then
                 ShowErrorMessageBox(My.Resources.errMsgOp01FNAME)
                 Exit Sub

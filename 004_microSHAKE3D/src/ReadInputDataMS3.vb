@@ -2047,10 +2047,9 @@ L0:
 
                 ' IDAMP
                 .IDAMP = Mid(line, fmtNo).Trim
-                ' Sorting after each append reorders all entries by the comparison of Option15, so
-                ' an entry's index is not its order in the file. If the sort throws, the card
-                ' already counts as found.
-                Array.Sort(Of DefinitionInputData.Option15)(inData.op15)
+                ' Sorting after each append puts the entries 1.. in the editor's order (LOTP, LOUT,
+                ' LINT), so an entry's index is not its order in the file.
+                Array.Sort(inData.op15, 1, ind, Comparer(Of DefinitionInputData.Option15).Create(Function(a, b) (CInt(a.LOTP), CInt(a.LOUT), CInt(a.LINT)).CompareTo((CInt(b.LOTP), CInt(b.LOUT), CInt(b.LINT)))))
 
             End With
 

@@ -1141,8 +1141,8 @@ GetMskInputDataOp14Error:
       p = p + 10
       .IDAMP = Trim$(Mid$(line, p))
     End With
-    ' The sort runs after success is set, so an exception here still returns True.
-    System.Array.Sort(mskInData.op15)
+    ' Entries 1.. are kept in the editor's order: LOTP, LOUT, LINT.
+    System.Array.Sort(mskInData.op15, 1, index, Comparer(Of MskOption15).Create(Function(a, b) (a.LOTP, a.LOUT, a.LINT).CompareTo((b.LOTP, b.LOUT, b.LINT))))
 
 GetMskInputDataOp15Error:
 
@@ -1268,6 +1268,7 @@ GetMskInputDataOp16Error:
     ms3Op02.IDNT = mskOp02.IDNT
     For i = 1 To CInt(ms3Op02.ML)
       With ms3Op02.Layer(i)
+        .Initialize()
         .K = CStr(mskOp02.LAYER(i).K)
         .JCARV0 = CStr(mskOp02.LAYER(i).JCARV0)
         .HL = CStr(mskOp02.LAYER(i).HL)

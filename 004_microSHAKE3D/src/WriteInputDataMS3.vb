@@ -246,7 +246,7 @@ L0:
                 Case 10 : lines(rowNum) &= Space(65)
                 Case Is <= 65 : lines(rowNum) &= Space(10)
             End Select
-            lines(rowNum) &= Space(2) & inData.op02.NFLG
+            lines(rowNum) &= Space(2) & inData.op02.NFLG.PadLeft(3)
         End If
         rowNum += 1
         ' Reserves the ML layer rows plus the spare slot.
