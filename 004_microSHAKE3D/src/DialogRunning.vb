@@ -47,7 +47,9 @@ Public Class DialogRunning
     Private Sub Tick(ByVal state As Object)
         Dim inputFile As String = inputDataFile
         Try
-            solvRtn = RunProgram(solvExe, inputFile, True, ProcessWindowStyle.Hidden) ' Führe css mit der Datei aus
+            Dim rtn As Integer = RunProgram(solvExe, inputFile, True, ProcessWindowStyle.Hidden) ' Führe den Löser mit der Datei aus
+            ' Nach Abbruch (100) bleibt der Rückgabewert der Abbruch
+            If solvRtn <> 100 Then solvRtn = rtn
         Catch ex As Exception
             ' -10 marks an exception from RunProgram, apart from the 100 set on cancel.
             solvRtn = -10 ' unbekannter Fehler - Kann eigentlich nicht vorkommen
@@ -56,15 +58,13 @@ Public Class DialogRunning
         DialogResult = DialogResult.OK
     End Sub
     Private Sub ButtonCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonCancel.Click
-        ' --- Prozess css killen ---
-        ' Bei Abbruch muss der Prozess css beendet werden
-        For Each prc As Process In Process.GetProcessesByName("css")
-            prc.Kill()
-        Next
-        EffectTimer.Stop() ' Stoppe Timer
-
         ' --- Rückgabewert mit Cancel ---
         solvRtn = 100 ' cancel by user
+        ' --- gestarteten Löser killen ---
+        ' Bei Abbruch muss der gestartete Löser beendet werden (unter Mono heißt er "mono-sgen", nicht nach Namen suchen)
+        If solvProc IsNot Nothing AndAlso Not solvProc.HasExited Then solvProc.Kill()
+        EffectTimer.Stop() ' Stoppe Timer
+
         DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
     Sub New()

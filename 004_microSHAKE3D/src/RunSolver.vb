@@ -5,6 +5,8 @@ Module RunSolver
         System.IO.Path.Combine(My.Application.Info.DirectoryPath, "ms3slv.exe")
     ''' <summary>ソルバの結果（コード）</summary>
     Friend solvRtn As Integer
+    ''' <summary>起動したソルバのプロセス（キャンセル用）</summary>
+    Friend solvProc As Process
 
     ''' <summary>
     ''' 必須オプションを入力したか？
@@ -81,6 +83,7 @@ Module RunSolver
                     .Arguments = """" & strArg & """"
                 End With
                 .Start()
+                solvProc = proc
             End If
             ' WaitForExit(Integer.MaxValue) blocks for about 24.8 days at most. The loop repeats
             ' only if the process is still running, so the caller waits until the program ends.
