@@ -903,6 +903,150 @@ Module sf_prpgrp_mdl
 	End Sub
 
 
+	'-------------------------------------------------------------------------
+	'	τ/G0-γ グラフ作成
+	'
+	'	チェックされた歪点毎の履歴ループ (g_gam, g_tau) を prp_pctbox の Image に描く。
+	'	軸は自動 (itgvert_axsflg, itghorz_axsflg = 1) なら 0 を中心に対称、手動 (2) なら
+	'	tgvert_min～tgvert_max, tghorz_min～tghorz_max。ループの色は ipl_graph と同じ brgb
+	'	で、状態 ig_sts が 0 以外の点は赤。
+	'-------------------------------------------------------------------------
+	Public Sub prp_graph(ByRef irtn As Integer)
+		Dim ip As System.Drawing.Font
+		Dim iw As Integer, ih As Integer
+		Dim iscl As Integer, jscl As Integer, jw As Integer, jc As Integer
+		Dim ivert As Integer, ihorz As Integer
+		Dim idsc As Integer, jtxt As Integer
+		Dim sptn As String
+		Dim xtmp As Single, ytmp As Single
+		Dim dvmax As Double, dvmin As Double, dvspn As Double
+		Dim dhmax As Double, dhmin As Double, dhspn As Double
+		Dim xwscl As Double, ywscl As Double
+		Dim spxy(prp_inp.isepa - 1) As PointF
+
+		Dim gf10 As Font = New Font("ＭＳ 明朝", 9)
+		Dim gf8 As Font = New Font("ＭＳ 明朝", 8)
+
+		Try
+
+			irtn = 0
+
+			'----- グラフ Bitmap インスタンス生成 -----
+			If imgflg > 1 Then
+				If Not (sf_prpgrp_frm.prp_pctbox.Image Is Nothing) Then
+					sf_prpgrp_frm.prp_pctbox.Image.Dispose()
+					imgflg = 0
+				End If
+			End If
+			iw = sf_prpgrp_frm.prp_pctbox.ClientSize.Width
+			ih = sf_prpgrp_frm.prp_pctbox.ClientSize.Height
+			If imgflg = 0 Then
+				sf_prpgrp_frm.prp_pctbox.Image = New Bitmap(iw, ih)
+				imgflg = 1
+			End If
+			Dim g As Graphics = Graphics.FromImage(sf_prpgrp_frm.prp_pctbox.Image)
+			g.Clear(Color.White)
+
+			'----- 描画点数が 0 なら Return -----
+			If igrpnum = 0 Then
+				gf10.Dispose()
+				gf8.Dispose()
+				g.Dispose()
+				Return
+			End If
+
+			'----- グラフ領域（ipl_graph と同じ配置） -----
+			iscl = CInt(iw * 0.12)
+			jscl = CInt(ih * 0.05)
+			jw = CInt(iw * 0.76)
+			jc = CInt(ih * 0.8)
+
+			g.DrawString("γ", gf10, Brushes.Black, CSng(iw * 0.5), CSng(ih * 0.92))
+			g.TranslateTransform(CSng(iw * 0.01), CSng(ih * 0.5))
+			g.RotateTransform(270)
+			g.DrawString("τ/G0", gf10, Brushes.Black, 0, 0)
+			g.ResetTransform()
+			g.DrawRectangle(Pens.Black, iscl, jscl, jw, jc)
+
+			'----- グラフスケール -----
+			For i As Integer = 0 To igrpnum - 1
+				For j As Integer = 0 To prp_inp.isepa - 1
+					dhmax = Math.Max(dhmax, Math.Abs(g_gam(j, i)))
+					dvmax = Math.Max(dvmax, Math.Abs(g_tau(j, i)))
+				Next
+			Next
+			If itgvert_axsflg = 1 Then
+				grp_sclcal(dvmax, dvspn, ivert)
+				dvmin = -dvmax
+				ivert *= 2
+			Else
+				dvmax = tgvert_max
+				dvmin = tgvert_min
+				grp_spncal(dvmax, dvmin, dvspn, ivert)
+			End If
+			If itghorz_axsflg = 1 Then
+				grp_sclcal(dhmax, dhspn, ihorz)
+				dhmin = -dhmax
+				ihorz *= 2
+			Else
+				dhmax = tghorz_max
+				dhmin = tghorz_min
+				grp_spncal(dhmax, dhmin, dhspn, ihorz)
+			End If
+			xwscl = jw / (dhmax - dhmin)
+			ywscl = jc / (dvmax - dvmin)
+
+			'----- グリッド線と目盛値 -----
+			ip = gf8
+			Call grp_scltyp(dhspn, idsc)
+			For i As Integer = 0 To ihorz
+				xtmp = CSng(iscl + dhspn * i * xwscl)
+				g.DrawLine(Pens.LightGray, xtmp, jscl, xtmp, jscl + jc)
+				jtxt = 0
+				Call grp_sclnum(dhmin + dhspn * i, idsc, sptn, jtxt)
+				g.DrawString(sptn, ip, Brushes.Black, CSng(xtmp - jtxt * ip.Size * 0.9 / 2), CSng(ih * 0.87))
+			Next
+			Call grp_scltyp(dvspn, idsc)
+			For i As Integer = 0 To ivert
+				ytmp = CSng(jscl + jc - dvspn * i * ywscl)
+				g.DrawLine(Pens.LightGray, iscl, ytmp, iscl + jw, ytmp)
+				jtxt = 0
+				Call grp_sclnum(dvmin + dvspn * i, idsc, sptn, jtxt)
+				g.DrawString(sptn, ip, Brushes.Black, CSng(iscl - jtxt * ip.Size * 0.9 - 4), CSng(ytmp - ip.Height / 2))
+			Next
+
+			'----- 履歴ループ描画 -----
+			g.SetClip(New Rectangle(iscl, jscl, jw, jc))
+			g.DrawLine(Pens.Gray, CSng(iscl - dhmin * xwscl), jscl, CSng(iscl - dhmin * xwscl), jscl + jc)
+			g.DrawLine(Pens.Gray, iscl, CSng(jscl + jc + dvmin * ywscl), iscl + jw, CSng(jscl + jc + dvmin * ywscl))
+			For i As Integer = 0 To igrpnum - 1
+				For j As Integer = 0 To prp_inp.isepa - 1
+					spxy(j).X = CSng(iscl + (g_gam(j, i) - dhmin) * xwscl)
+					spxy(j).Y = CSng(jscl + jc - (g_tau(j, i) - dvmin) * ywscl)
+				Next
+				Dim pn As Pen = brgb(1 + i Mod (brgb.Length - 1))
+				If ig_sts(i) <> 0 Then pn = brgb(0)
+				g.DrawLines(pn, spxy)
+				g.DrawString(String.Format("{0,3:##0}:", ig_dtno(i)) & g_strn(i).ToString("0.0000"), ip, New SolidBrush(pn.Color), iscl + 4, CSng(jscl + 4 + i * ip.Height))
+			Next
+
+			gf10.Dispose()
+			gf8.Dispose()
+			g.Dispose()
+
+		Catch ex As Exception
+			MsgBox("例外が発生しました。" & vbCrLf & ex.Message)
+			irtn = 1
+		End Try
+
+	End Sub
+
+	Private brgb() As Pen = {Pens.Red, Pens.Blue, Pens.Green, _
+											 Pens.Orange, Pens.Violet, Pens.SteelBlue, _
+											 Pens.DarkOliveGreen, Pens.Aqua, Pens.DeepPink, _
+	 										 Pens.Navy, Pens.Purple, Pens.Gray, _
+											 Pens.Chocolate, Pens.YellowGreen, Pens.DarkCyan}
+
 	Public Sub ipl_graph(ByVal e As System.Windows.Forms.PaintEventArgs, _
 												ByRef irtn As Integer)
 		Dim ip As System.Drawing.Font
@@ -933,11 +1077,6 @@ Module sf_prpgrp_mdl
 		Dim spxyz(prp_inp.isepa) As Point
 		Dim xpos As Single, ypos As Single
 
-		Dim brgb() As Pen = {Pens.Red, Pens.Blue, Pens.Green, _
-												 Pens.Orange, Pens.Violet, Pens.SteelBlue, _
-												 Pens.DarkOliveGreen, Pens.Aqua, Pens.DeepPink, _
-		 										 Pens.Navy, Pens.Purple, Pens.Gray, _
-												 Pens.Chocolate, Pens.YellowGreen, Pens.DarkCyan}
 		Dim drec As System.Drawing.Rectangle
 		Dim xwscl As Double, ywscl As Double, zwscl As Double
 		Dim xscl As Double
@@ -953,6 +1092,8 @@ Module sf_prpgrp_mdl
 		Try
 
 			irtn = 0
+			' 部分再描画の ClipRectangle ではなく PictureBox 全体の大きさで配置する
+			e = New System.Windows.Forms.PaintEventArgs(e.Graphics, sf_prpgrp_frm.ipl_pctbox.ClientRectangle)
 
 			'----- グラフ Bitmap インスタンス生成 -----
 			If imgipl > 1 Then
@@ -1461,7 +1602,7 @@ Module sf_prpgrp_mdl
 
 			sbuf = "歪依存特性番号,タイトル"
 			osfl.WriteLine(sbuf)
-			sbuf = ig_prpno(ipl_no).ToString("D") + "," + sg_ttl(ipl_no)
+			sbuf = noprp(ipl_no).ToString("D") + "," + sttl(ipl_no)
 			osfl.WriteLine(sbuf)
 
 			sbuf = "骨格曲線データ数,内挿,外挿"
@@ -1529,7 +1670,7 @@ Module sf_prpgrp_mdl
 
 			sbuf = "歪依存特性番号,タイトル"
 			osfl.WriteLine(sbuf)
-			sbuf = ig_prpno(ipl_no).ToString("D") + "," + sg_ttl(ipl_no)
+			sbuf = noprp(ipl_no).ToString("D") + "," + sttl(ipl_no)
 			osfl.WriteLine(sbuf)
 
 			sbuf = "補間データ数,内挿,外挿"
