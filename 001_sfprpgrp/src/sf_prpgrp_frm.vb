@@ -30,6 +30,8 @@ Public Class sf_prpgrp_frm
         ifrmfg = 1
         cmbbox_data.Items.Clear()
         prp_TreeView.Nodes.Clear()
+        cmbbox_intpl.SelectedIndex = -1
+        cmbbox_extpl.SelectedIndex = -1
         ifrmfg = 0
         nintpl = 0
         Call grp_data_set(irtn)
@@ -90,7 +92,7 @@ Public Class sf_prpgrp_frm
 
     Private Sub ipl_pctbox_Paint(ByVal sender As System.Object, ByVal e As PaintEventArgs) Handles ipl_pctbox.Paint
         Dim irtn As Integer
-        If nintpl = 0 Then Return
+        If nintpl = 0 And igrpnum > 0 Then Return
         Call ipl_graph(e, irtn)
         If ipl_pctbox.Image IsNot Nothing Then e.Graphics.DrawImage(ipl_pctbox.Image, 0, 0)
     End Sub
