@@ -277,9 +277,10 @@ Public Class DialogSetting
                 ed_Gset.dptpos(1) = CSng(Convert.ToDouble(TextMax(index).Text))
 
                 ' 不正値入力チェック
-                If ed_Gset.dptpos(0) > ed_Gset.dptpos(1) Then
-                    ' Depth top must not exceed bottom; for example, top 10 with bottom 5 is
-                    ' rejected here. Only leaving this box runs the check.
+                If ed_Gset.dptpos(0) < ed_Gset.dptpos(1) Then
+                    ' Depths are negative downward, so the top must not be below the bottom; for
+                    ' example, top -10 with bottom -5 is rejected here. Only leaving this box runs
+                    ' the check.
                     Dim msg As String = "The range specification of the depth direction is reverse."
                     MessageBox.Show(msg, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextMax(0).Text = ""

@@ -243,7 +243,6 @@ Public Class FormDistribution
 
         e.Graphics.DrawImage(img, X, Y, e.MarginBounds.Width, img.Height * swRate)
         e.HasMorePages = False
-        img.Dispose()
 
     End Sub
 

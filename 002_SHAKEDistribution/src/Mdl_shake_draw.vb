@@ -456,7 +456,7 @@ Module Mdl_Shake_draw
     '　　　: nummax - 描画する数値の文字最大数
     '履歴　: V1.1.53 0916
     '****************************************************************
-    Public Sub xscl_font_set(ByVal ndpth As Integer, ByRef idwf() As Integer, _
+    Public Sub xscl_font_set(ByVal ndpth As Integer, ByVal idwf() As Integer, _
                     ByRef acc() As Single, ByRef vel() As Single, ByRef rdsp() As Single, _
                     ByRef strs() As Single, ByRef strn() As Single, ByRef vs(,) As Single, ByRef damp(,) As Single, _
                     ByRef isclflg() As Integer, ByRef sclval(,) As Single, xglng As Double, _
@@ -467,6 +467,8 @@ Module Mdl_Shake_draw
         Dim snumx As String
         Dim spn, grpmax, jspn As Double
         irtn = 0
+        ' idwf holds the panel order of quantity slot iwf; below it is read as the code iwf + 1.
+        idwf = idwf.Select(Function(ord, iq) If(ord = 0, 0, iq + 1)).ToArray()
         ' Node quantities (acceleration, velocity, displacement) have ndpth values; layer
         ' quantities (stress, strain, Vs, damping) have one per layer, ndpth-1 in all. This is why
         ' snum has ndpth-1 rows.
