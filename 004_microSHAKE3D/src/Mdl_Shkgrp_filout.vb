@@ -1,17 +1,7 @@
-''' <summary>
-''' Writer of the distribution file (.shd) that shk-dst.exe shows (Results > Distribution).
-''' Its format and body belong to the Distribution issue (issue 8) and are not written yet: until
-''' then nothing is written and ierr is nonzero, so the menu shows errMsgShdOut.
-''' </summary>
-Module Mdl_Shkgrp_filout
-
-    Friend Sub Shkgrp_filout(ByVal shdFile As String, ByVal inData As DefinitionInputData.MS3InputData, _
-                             ByVal outData As DefinitionOutput.MS3Output, ByRef ierr As Integer)
-        ierr = 1
-    End Sub
-
 Imports System.IO
 Imports System.Text
+
+''' <summary>
 ''' Writes the distribution file (.shd) that the viewer shk-dst.exe (002_SHAKEDistribution,
 ''' Mdl_shkdat_get) reads. Little-endian; Int32, Int16 and Single; text as 20-byte Shift-JIS
 ''' fields padded with spaces.
@@ -20,7 +10,11 @@ Imports System.Text
 ''' depths (Single × ndpth), then initial Vs, final Vs, initial damping and final damping
 ''' (Single × (ndpth-1) each). Then one record per (wave type, direction), wave type outer:
 ''' stspos (Int16, 1 = centre), acc, vel, rdsp (Single × ndpth), strs, strn (Single × (ndpth-1)).
+''' </summary>
+Module Mdl_Shkgrp_filout
+
     Private Const LenName As Integer = 20
+
     ''' <summary>
     ''' Nodes are the tops of layers 1 to ML (0 at ground level, negative downward); the layer
     ''' quantities belong to layers 1 to ML-1. The maxima come from outData.maxr, the final Vs and
@@ -37,6 +31,7 @@ Imports System.Text
         ' rslt row per direction X, Y, Z, as u07NcMaxr, u07NcMaxrStrs (τZX, τYZ, σZ) and
         ' u07NcMaxrStrn (γZX, γYZ, εZ) give them.
         Dim rows(,) As Integer = {{1, 3, 5}, {1, 3, 5}, {1, 3, 5}, {9, 7, 5}, {5, 3, 1}}
+
         ' Wave types present in the output: the sign of i1 is + for E+F and - for 2E.
         Dim signs As New List(Of Integer)
         For Each s As Integer In {1, -1}
@@ -55,6 +50,7 @@ Imports System.Text
             ierr = 1
             Exit Sub
         End If
+
         Try
             Using bw As New BinaryWriter(New FileStream(shdFile, FileMode.Create, FileAccess.Write))
                 bw.Write(3) : bw.Write(signs.Count) : bw.Write(ndpth) : bw.Write(0)
@@ -68,6 +64,7 @@ Imports System.Text
                                          My.Resources.strUnitStrs, My.Resources.strUnitStrn, My.Resources.strUnitWVel, My.Resources.strUnitDamp}
                     bw.Write(NameBytes(s))
                 Next
+
                 Dim dp As Single = 0
                 For i As Integer = 1 To ndpth
                     bw.Write(dp)
@@ -91,6 +88,7 @@ Imports System.Text
                 For i As Integer = 1 To ndpth - 1
                     bw.Write(oData.mat.layer(i).bl)
                 Next
+
                 For l As Integer = 0 To signs.Count - 1
                     For d As Integer = 0 To 2
                         bw.Write(CShort(1))
@@ -106,6 +104,8 @@ Imports System.Text
         Catch ex As Exception
             ierr = 2
         End Try
+    End Sub
+
     ''' <summary>
     ''' Index in maxr of the first section of code nc1 whose i1 sign is sign, or -1. Element 0 is
     ''' the unused one ReadOutput starts from.
@@ -116,6 +116,7 @@ Imports System.Text
         Next
         Return -1
     End Function
+
     ''' <summary>
     ''' Row row of a section spread over layers 1 to n by |i1|; layers the section lacks stay 0.
     ''' </summary>
@@ -127,6 +128,7 @@ Imports System.Text
         Next
         Return vals
     End Function
+
     ''' <summary>
     ''' A 20-byte Shift-JIS field padded with spaces (cut at 20 bytes).
     ''' </summary>
@@ -136,4 +138,5 @@ Imports System.Text
         Array.Copy(b, field, Math.Min(b.Length, LenName))
         Return field
     End Function
+
 End Module
