@@ -2,9 +2,67 @@ Imports System.Reflection
 Imports Xunit
 Imports SHAKE_Distribution
 Imports SHAKE_Distribution.ModuleSetDrawData
+Imports microSHAKE_3D
+Imports R = microSHAKE_3D.My.Resources.Resources
 
-' The distribution viewer (002_SHAKEDistribution, shk-dst.exe): its settings and drawing.
+' Results > Distribution: 004 writes the .shd file (Mdl_Shkgrp_filout) and the viewer
+' (002_SHAKEDistribution, shk-dst.exe) reads it, draws it and keeps its settings.
 Public Class DistributionTests
+    Implements IDisposable
+
+    Private ReadOnly shd As String = IO.Path.Combine(IO.Path.GetTempPath(), "dst_" & Guid.NewGuid().ToString("N") & ".shd")
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.File.Delete(shd)
+    End Sub
+
+    ' A maximum of section nc1 (wave type sign), rslt row r, step j: each one different.
+    Private Shared Function V(nc1 As Integer, sign As Integer, r As Integer, j As Integer) As Single
+        Return CSng(nc1 + r / 10 + j / 100 + If(sign < 0, 0.5, 0))
+    End Function
+
+    ' Two layers on the base (ML 3, layers 2 m and 3 m thick), the first with VS, the second with
+    ' GMOD only, and the maxima of solver version 2 for E+F and 2E, layer by layer.
+    Private Shared Sub SmallResults(ByRef inData As MS3InputData, ByRef oData As MS3Output)
+        inData.Initialize()
+        inData.init.GTT = "9.8"
+        inData.op02.ML = "3"
+        ReDim inData.op02.Layer(3)
+        inData.op02.Layer(1) = New Option02LayerCard With {.HL = "2.0", .W = "18.0", .VS = "150.0", .B = "0.02"}
+        inData.op02.Layer(2) = New Option02LayerCard With {.HL = "3.0", .W = "19.6", .GMOD = "80000", .VS = "0.0", .B = "0.03"}
+        inData.op02.Layer(3) = New Option02LayerCard With {.HL = "0.0", .W = "20.0", .VS = "400.0", .B = "0.01"}
+        oData.Initialize()
+        oData.solv_ver = 2
+        oData.mat.ml = 3
+        oData.mat.Initialize()
+        For i As Integer = 1 To 3
+            oData.mat.layer(i).vs = 100 * i + 5
+            oData.mat.layer(i).bl = CSng((4 + i) / 100)
+        Next
+        For Each nc1 As Integer In {201, 202, 204, 205, 213}
+            For Each sign As Integer In {1, -1}
+                Dim mr As New U07Maxr With {.nc1 = nc1, .n = 3}
+                mr.Initialize()
+                ReDim mr.rslt(12, 3)
+                For j As Integer = 1 To 3
+                    mr.i1(j) = sign * j
+                    For r As Integer = 1 To 12
+                        mr.rslt(r, j) = V(nc1, sign, r, j)
+                    Next
+                Next
+                ReDim Preserve oData.maxr(oData.maxr.Length)
+                oData.maxr(oData.maxr.Length - 1) = mr
+            Next
+        Next
+    End Sub
+
+    ' Writes the .shd as Results > Distribution does.
+    Private Sub WriteShd()
+        Dim inData As MS3InputData, oData As MS3Output, ierr As Integer
+        SmallResults(inData, oData)
+        Mdl_Shkgrp_filout.Shkgrp_filout(shd, inData, oData, ierr)
+        Assert.Equal(0, ierr)
+    End Sub
 
     ' The settings the viewer sets up after reading a file (FormDistribution's Load and Open).
     Private Shared Sub InitSettings()
@@ -51,6 +109,94 @@ Public Class DistributionTests
             t.Dispose()
         End Try
     End Sub
+
+#Region "Writer and reader"
+
+    <Fact>
+    Public Sub Shd_ReadsBackDepthsUnitsPropertiesAndTheMaximaPerWaveTypeAndDirection()
+        WriteShd()
+        Dim cd As Mdl_shkdat_get.CASE_DATA, sd(,) As Mdl_shkdat_get.SHAKE_DATA, err As Integer
+        Mdl_shkdat_get.shake_data_get(shd, cd, sd, err)
+        Assert.Equal(0, err)
+        Assert.Equal({"E+F", "2E"}, cd.ltype.Select(Function(x) x.Trim()))
+        Assert.Equal({R.strXdir, R.strYdir, R.strZdir}, cd.wd.Select(Function(x) x.Trim()))
+        Assert.Equal({0.0F, -2.0F, -5.0F}, gdata.dpth)
+        Assert.Equal(R.strUnitAcc, gdata.sunt(1).Trim())
+        Assert.Equal(R.strUnitDamp, gdata.sunt(7).Trim())
+        ' Initial Vs from VS, or from GMOD and W when VS is 0; final Vs and damping from MAT.
+        Assert.Equal({150.0F, 200.0F, 105.0F, 205.0F}, {cd.vs(0, 0), cd.vs(1, 0), cd.vs(0, 1), cd.vs(1, 1)})
+        Assert.Equal({0.02F, 0.03F, 0.05F, 0.06F}, {cd.damp(0, 0), cd.damp(1, 0), cd.damp(0, 1), cd.damp(1, 1)})
+        ' Wave type outer, direction inner; X, Y, Z take rslt rows 1, 3, 5 (stress τZX, τYZ, σZ:
+        ' 9, 7, 5; strain γZX, γYZ, εZ: 5, 3, 1); node k is the top of layer k + 1.
+        Assert.Equal({V(201, 1, 1, 1), V(201, 1, 1, 2), V(201, 1, 1, 3)}, sd(0, 0).acc)
+        Assert.Equal(V(202, -1, 3, 2), sd(1, 1).vel(1))
+        Assert.Equal(V(204, 1, 5, 3), sd(0, 2).rdsp(2))
+        Assert.Equal({V(205, -1, 9, 1), V(205, -1, 9, 2)}, sd(1, 0).strs)
+        Assert.Equal({V(213, 1, 1, 1), V(213, 1, 1, 2)}, sd(0, 2).strn)
+        Assert.Equal(1S, sd(1, 2).stspos)
+    End Sub
+
+    <Fact>
+    Public Sub Shd_NotWrittenWhenTheResultsLackTheMaterialSection()
+        Dim inData As MS3InputData, oData As MS3Output, ierr As Integer
+        SmallResults(inData, oData)
+        oData.mat = New U07Mat()
+        CloseBoxes(Sub() Mdl_Shkgrp_filout.Shkgrp_filout(shd, inData, oData, ierr))
+        Assert.NotEqual(0, ierr)
+        Assert.False(IO.File.Exists(shd))
+    End Sub
+
+#End Region
+
+#Region "Viewer"
+
+    ' Opens the file in the viewer as its Load and File > Open do (the path and the data it reads
+    ' are the form's own fields).
+    Private Sub OpenInViewer(f As FormDistribution)
+        Mdl_Shake_draw.imgflg = 0
+        f.Show()
+        Dim field = Function(name As String) GetType(FormDistribution).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+        field("binaryPath").SetValue(f, shd)
+        Dim args() As Object = {shd, Nothing, Nothing}
+        Assert.True(CBool(GetType(FormDistribution).GetMethod("Get_ShakeData", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)))
+        field("case_dt").SetValue(f, args(1))
+        field("shake_dt").SetValue(f, args(2))
+        InitSettings()
+    End Sub
+
+    <Fact>
+    Public Sub Viewer_PickingDirectionAndWaveTypeDrawsThatRecord()
+        WriteShd()
+        Using f As New FormDistribution()
+            OpenInViewer(f)
+            Assert.False(f.ButtonSaveText.Enabled)
+            CloseBoxes(Sub()
+                           f.ComboDirection.SelectedIndex = 1
+                           f.ComboLayerType.SelectedIndex = 1
+                       End Sub)
+            Assert.Equal(V(201, -1, 3, 2), gdata.acc(1))
+            Assert.Equal(V(205, -1, 7, 1), gdata.strs(0))
+            Assert.True(f.ButtonSaveText.Enabled)
+            Dim bmp As Bitmap = DirectCast(f.PictureChart.Image, Bitmap)
+            Assert.Contains(Enumerable.Range(0, bmp.Width).SelectMany(Function(x) Enumerable.Range(0, bmp.Height).Select(Function(y) bmp.GetPixel(x, y).ToArgb())), Function(c) c = Color.Blue.ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Viewer_OpensWithAllPanelsInOrderAutoScaledOverTheWholeDepth()
+        WriteShd()
+        Using f As New FormDistribution()
+            OpenInViewer(f)
+        End Using
+        Assert.Equal({1, 2, 3, 4, 5, 6, 7}, gset.idwf)
+        Assert.All(gset.isclflg, Sub(x) Assert.Equal(1, x))
+        Assert.All(gset.idtshw, Sub(x) Assert.Equal(1, x))
+        Assert.Equal(0, gset.idptscl)
+        Assert.Equal({0.0F, -5.0F}, gset.dptpos)
+        Assert.Equal(R.strUnitAcc, gset.unit(1))
+    End Sub
+
+#End Region
 
 #Region "Slips mended"
 
