@@ -5,7 +5,7 @@
 ' and Y components, P waves for Z; small-strain modulus and damping B of each layer, no
 ' strain-compatible iteration; input at layer IN_ of option 03 as 2E or E+F) and writes
 ' <input base>.U07 in the layout ReadBinaryOutput reads, with solver version 1 codes. Units: the
-' wave in cm/s2 (gal), lengths in m, moduli as GMOD; displacement in cm, strain 1 (MAXR: %).
+' wave in cm/s2 (gal), lengths in m, moduli as GMOD; displacement in cm, strain 1 (MAXR, MAT: %).
 ' Bad input: <input base>.err with the reason, exit code 1.
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -252,24 +252,25 @@ Module Ms3Slv
     ' mid-layer) in direction d at layer m as 2E (t = 0) or E+F (t = 1)
     Private Function Series(ByVal d As Integer, ByVal q As Integer, ByVal t As Integer, ByVal m As Integer) As Double()
         Dim s(nfft - 1) As Complex
-        For j As Integer = 1 To nfft \ 2
+        For j As Integer = 0 To nfft \ 2
             Dim w As Double = 2 * Math.PI * j / (nfft * dt)
             If fmax > 0 AndAlso j / (nfft * dt) > fmax Then Exit For
-            ' displacement of the input over its own 2E or E+F amplitude
-            Dim u As Complex = ain(d)(j) / (-w * w) / Resp(d, j, inLay, inType)
+            ' input over its own 2E or E+F amplitude; velocity and displacement have no 0 Hz term
+            Dim a As Complex = ain(d)(j) / Resp(d, j, inLay, inType)
+            If j = 0 AndAlso q <> 1 Then Continue For
             Select Case q
-                Case 1 : s(j) = Resp(d, j, m, t) * u * (-w * w)
-                Case 2 : s(j) = Resp(d, j, m, t) * u * Complex.ImaginaryOne * w
-                Case 3 : s(j) = Resp(d, j, m, t) * u
+                Case 1 : s(j) = Resp(d, j, m, t) * a
+                Case 2 : s(j) = Resp(d, j, m, t) * a / (Complex.ImaginaryOne * w)
+                Case 3 : s(j) = Resp(d, j, m, t) * a / (-w * w)
                 Case Else
                     ' du/dz with u in cm and z in m; stress = modulus * strain
                     Dim k As Complex = w / VStar(d, m)
                     Dim p As Complex = Complex.Exp(Complex.ImaginaryOne * k * lay(m).h / 2)
                     Dim e As Complex = eA(d)(j, m), f As Complex = fA(d)(j, m)
-                    s(j) = Complex.ImaginaryOne * k * If(t = 0, 2 * e * p, e * p - f / p) * u / 100
+                    s(j) = Complex.ImaginaryOne * k * If(t = 0, 2 * e * p, e * p - f / p) * a / (-w * w) / 100
                     If q = 41 Then s(j) *= Modulus(d, m)
             End Select
-            If j < nfft - j Then s(nfft - j) = Complex.Conjugate(s(j))
+            If j > 0 AndAlso j < nfft - j Then s(nfft - j) = Complex.Conjugate(s(j))
         Next
         Fourier.Inverse(s, FourierOptions.Matlab)
         Return s.Take(nv).Select(Function(x) x.Real).ToArray()
@@ -381,19 +382,19 @@ Module Ms3Slv
                 If m = ml Then Continue For
                 Peak(Hypot(tau(1), tau(2)), maxr(t)(4), 11, m)
                 Peak(Hypot(gam(1), gam(2)), maxr(t)(5), 7, m, 100)
-                If t = 1 Then emx(m) = maxr(t)(5)(7, m) / 100
+                If t = 1 Then emx(m) = maxr(t)(5)(7, m)
             Next
         Next
 
         Using bw As New BinaryWriter(File.Create(outFile))
-            ' MAT: lrec, lastmat, nlast, msoil, ml, mwl, ident, title; one record per layer
+            ' MAT: lrec, lastmat, nlast, msoil, ml, mwl, ident, title; per layer emx = max strain (%), stra = PRMUL * emx
             Rec(bw, "MAT ", 52, 1, ml, msoil, ml, 0, Left(ident, 24).PadRight(24), Left(title, 16).PadRight(16))
             For m As Integer = 1 To ml
                 With lay(m)
-                    ' linear: the final modulus and damping are the initial ones (ratios ger, ber)
+                    ' one linear pass: final G and h are the initial ones, their change (ger, ber, %) is 0
                     Dim gl As Double = .g0, bl As Double = .b
                     Rec(bw, m, .jc, CSng(.h), CSng(.w), CSng(gl), CSng(bl), CSng(.po), emx(m), CSng(prmul * emx(m)),
-                        CSng(.vs), CSng(.vp), CSng(gl / .g0), CSng(If(.b > 0, bl / .b, 0)))
+                        CSng(.vs), CSng(.vp), CSng(100 * Math.Abs(gl - .g0) / gl), CSng(If(bl > 0, 100 * Math.Abs(bl - .b) / bl, 0)))
                 End With
             Next
             ' MAXR: nc1, nc2, lrec; n, (i1, i2) per layer, then rows per layer
