@@ -59,7 +59,12 @@ Public Class ExcelOutputTests
             ' As OutputContents' OK hands them over: a waveform, a spectrum, an amplification, the
             ' absolute acceleration profile (rslt row 1) and the converged Vs (property 10).
             dlg.selectedItems = {"1,1", "2,1", "3,1", "4,1,1", "5,10"}
-            Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+            ' Should the worker thread die, the dialog is closed after a while, so the test fails
+            ' instead of waiting.
+            Using guard As New System.Windows.Forms.Timer With {.Interval = 20000, .Enabled = True}
+                AddHandler guard.Tick, Sub() dlg.Close()
+                Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+            End Using
         End Using
 
         ' Made visible, the Excel stand-in wrote each sheet as CSV into a new folder.
