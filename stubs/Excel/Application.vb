@@ -36,7 +36,7 @@ End Class
 Public Class Workbooks
     Friend ReadOnly books As New List(Of Workbook)
 
-    Public Function Add(Optional Template As Object = Nothing) As Workbook
+    Public Function Add() As Workbook
         Dim book As New Workbook("Book" & (books.Count + 1).ToString)
         books.Add(book)
         Return book
@@ -75,24 +75,11 @@ Public Class Sheets
     ''' <summary>
     ''' As in Excel, the new sheet goes in before the active one, is named SheetN and becomes active.
     ''' </summary>
-    Public Function Add(Optional Before As Object = Nothing, Optional After As Object = Nothing, Optional Count As Object = Nothing, Optional Type As Object = Nothing) As Object
+    Public Function Add() As Object
         made += 1
         Dim sheet As New Worksheet(book, "Sheet" & made.ToString)
         list.Insert(If(active Is Nothing, 0, list.IndexOf(active)), sheet)
         active = sheet
         Return sheet
     End Function
-
-    Public ReadOnly Property Count As Integer
-        Get
-            Return list.Count
-        End Get
-    End Property
-
-    Default Public ReadOnly Property Item(Index As Object) As Object
-        Get
-            If TypeOf Index Is String Then Return list.Find(Function(s) String.Equals(s.Name, CStr(Index), StringComparison.OrdinalIgnoreCase))
-            Return list(CInt(Index) - 1)
-        End Get
-    End Property
 End Class
