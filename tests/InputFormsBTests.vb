@@ -43,6 +43,8 @@ Public Class InputFormsBTests
         File.WriteAllLines(ms3, Ms3Lines)
         DefinitionInputData.setOption = New Byte(0) {}
         Assert.True(ReadInputDataMS3.ReadInputData(ms3, DefinitionInputData.setOption))
+        ' Only the window's OK is to register its option.
+        DefinitionInputData.setOption = New Byte(0) {}
         main.selLang = "en-US"
         main.isEdited = False
     End Sub
