@@ -241,7 +241,7 @@ Public Class InputDataOp02
         ' test.
         For i = 1 To MaxLayerNum
             If Trim(DataLayer.Item("ColHL", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColW", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColGMOD", i - 1).Value) = Nothing _
-                And Trim(DataLayer.Item("ColVs", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColPOM", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColVP", i - 1).Value) = Nothing _
+                And Trim(DataLayer.Item("ColVS", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColPOM", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColVP", i - 1).Value) = Nothing _
                 And Trim(DataLayer.Item("ColB", i - 1).Value) = Nothing And Trim(DataLayer.Item("ColJCARV0", i - 1).Value) = Nothing Then
                 Exit For
             Else
@@ -266,7 +266,7 @@ Public Class InputDataOp02
                         If Trim(DataLayer.Item("ColPOM", i - 1).Value) <> Nothing Then .POM = DataLayer.Item("ColPOM", i - 1).Value
                     Else
                         .GMOD = 0
-                        If Trim(DataLayer.Item("ColVs", i - 1).Value) <> Nothing Then .VS = DataLayer.Item("ColVs", i - 1).Value
+                        If Trim(DataLayer.Item("ColVS", i - 1).Value) <> Nothing Then .VS = DataLayer.Item("ColVS", i - 1).Value
                         If Trim(DataLayer.Item("ColVP", i - 1).Value) <> Nothing Then .POM = DataLayer.Item("ColVP", i - 1).Value
                     End If
                     If Trim(DataLayer.Item("ColB", i - 1).Value) <> Nothing Then .B = DataLayer.Item("ColB", i - 1).Value
