@@ -230,6 +230,20 @@ Public Class InputFormsATests
         Assert.Equal("1", frm.TextIN.Text)
         frm.TextFMT1.Text = ""
         Assert.False(frm.ButtonOK.Enabled)
+        ' Option 30: corners not in rising order, or not numbers, are refused with a message
+        ' (closed here) and nothing is stored.
+        frm.TextFMT1.Text = "(3F10.4)"
+        For Each corners In {({"5.0", "1.0"}), ({"x", ""})}
+            frm.TextBox_f1.Text = corners(0)
+            frm.TextBox_f2.Text = corners(1)
+            Using closer As New Timer With {.Interval = 300, .Enabled = True}
+                AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)?.Close()
+                frm.ButtonOK.PerformClick()
+            End Using
+            Assert.False(frm.IsDisposed)
+            Assert.Equal(String.Empty, inputData.op01.NV)
+            Assert.Equal(1, setOption.Length)
+        Next
         frm.Close()
 
         ' Option 08: an interpolation that allows no extrapolation offers none.
