@@ -21,6 +21,7 @@ Public Class InputFormsATests
         op08_ep_item = redim_op08_ep()
         Forms.MS3DMain.selLang = "en-US"
         inputData.Initialize()
+        inputDataFile = Nothing
         setOption = New Byte(0) {}
         With inputData.op02
             .ML = "1"
@@ -51,6 +52,14 @@ Public Class InputFormsATests
     Private Shared Sub ShowAsMenu(frm As Form)
         frm.Show()
         Application.DoEvents()
+    End Sub
+
+    ' Clicks a button whose code may open a message box, and closes that box so the test goes on.
+    Private Shared Sub ClickClosingBoxes(button As Button)
+        Using closer As New Timer With {.Interval = 300, .Enabled = True}
+            AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)?.Close()
+            button.PerformClick()
+        End Using
     End Sub
 
     ' A wave file of one header line and 5 values in (3F10.4); its peak is -5.0.
@@ -171,8 +180,11 @@ Public Class InputFormsATests
     End Sub
 
     <Fact>
-    Public Sub WaveChart_ReadsTheWaveThroughREADWAVEScaledToXMAX()
+    Public Sub WaveChart_ReadsTheWaveBesideTheInputFileThroughREADWAVEScaledToXMAX()
         Dim frm As InputDataOp01Op03 = OpenWaveWindow(MakeWaveFile())
+        ' Named relative to the input file, as files read or converted hold it.
+        inputDataFile = Path.Combine(dir, "site.ms3")
+        frm.TextFNAME1.Text = "wave.txt"
         frm.TextXF1.Text = ""
         frm.TextXMAX1.Text = "10.0"
         Dim dlg As DialogWaveChart = Forms.DialogWaveChart
@@ -181,7 +193,7 @@ Public Class InputFormsATests
                                   shown = {dlg.LabelMax.Text, dlg.LabelMin.Text, dlg.LabelMaxAbs.Text, dlg.LabelTotalTime.Text}
                                   dlg.Close()
                               End Sub
-        frm.ButtonShowWaveChart1.PerformClick()
+        ClickClosingBoxes(frm.ButtonShowWaveChart1)
         dlg.Dispose()
 
         ' Peak -5.0 scaled to 10: 1, -5, 2, 0.5, 2.5 become 2, -10, 4, 1, 5.
@@ -236,10 +248,7 @@ Public Class InputFormsATests
         For Each corners In {({"5.0", "1.0"}), ({"x", ""})}
             frm.TextBox_f1.Text = corners(0)
             frm.TextBox_f2.Text = corners(1)
-            Using closer As New Timer With {.Interval = 300, .Enabled = True}
-                AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)?.Close()
-                frm.ButtonOK.PerformClick()
-            End Using
+            ClickClosingBoxes(frm.ButtonOK)
             Assert.False(frm.IsDisposed)
             Assert.Equal(String.Empty, inputData.op01.NV)
             Assert.Equal(1, setOption.Length)

@@ -176,7 +176,7 @@ Public Class InputDataOp01Op03
         End If
 
         With DialogWaveText
-            .waveFile = fileName
+            .waveFile = WavePath(fileName)
             .waveNo = index
             .ShowDialog(Me)
         End With
@@ -202,7 +202,7 @@ Public Class InputDataOp01Op03
         End If
 
 
-        Dim wvFile As String = waveFile        ' ファイル名
+        Dim wvFile As String = WavePath(waveFile)        ' ファイル名
         Dim nv As Integer = TextNV.Text       ' 波形データの個数
 
         Dim xf As Single = 0   ' 始時刻
@@ -428,6 +428,15 @@ Public Class InputDataOp01Op03
 
     Private Function ButtonShowWaveChart(ByVal index As Integer) As Button
         Return CType(Me.Controls("ButtonShowWaveChart" & index.ToString), Button)
+    End Function
+
+    ''' <summary>
+    ''' A relative name is taken against the input file's folder, as CheckWaveFile does (on
+    ''' Windows the file dialog had made that folder the current one).
+    ''' </summary>
+    Private Function WavePath(ByVal waveFile As String) As String
+        If DefinitionInputData.inputDataFile = Nothing OrElse IO.Path.IsPathRooted(waveFile) Then Return waveFile
+        Return IO.Path.Combine(IO.Path.GetDirectoryName(DefinitionInputData.inputDataFile), waveFile)
     End Function
 
     Private Function CheckForShowWaveChart(ByVal index As Integer) As Boolean
