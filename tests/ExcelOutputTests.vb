@@ -72,6 +72,7 @@ Public Class ExcelOutputTests
             Where(Function(d) d.CreationTime >= started).OrderBy(Function(d) d.CreationTime).Last()
         Dim sheets As Dictionary(Of String, String()) = book.GetFiles("*.csv").Select(Function(f) File.ReadAllLines(f.FullName)).
             Where(Function(l) l.Length > 0).ToDictionary(Function(l) l(0).Split(","c)(0), Function(l) l.Skip(1).Select(Function(r) r.TrimEnd(","c)).ToArray())
+        book.Delete(True)
         Dim expected As New Dictionary(Of String, String()) From {
             {DefinitionOutput.GetItemFromID(DefinitionOutput.u07Name, "1"), {DefinitionOutput.GetItemFromID(DefinitionOutput.unitWave, "x"), "0.01,12.5", "0.02,-7.25"}},
             {DefinitionOutput.GetItemFromID(DefinitionOutput.u07Name, "2"), {DefinitionOutput.GetItemFromID(DefinitionOutput.unitSpec, "x"), "0.1,250", "1,300"}},
