@@ -148,6 +148,53 @@ Public Class DistributionTests
 
 #End Region
 
+#Region "Results > Distribution"
+
+    <Fact>
+    Public Sub ResultsDistribution_WritesTheShdOfTheSolversResultsNextToTheInput()
+        ' Behind the licence check, as the program runs after one that passed.
+        ModuleMS3D.LimitToFunction(CheckHasp.CheckHasp.CheckHaspError.NoError)
+        Dim dir As String = IO.Path.ChangeExtension(shd, Nothing)
+        IO.Directory.CreateDirectory(dir)
+        Try
+            ' Two soil layers (2 m, 3 m) on the base, a 64-step wave at the base as E+F.
+            IO.File.WriteAllLines(IO.Path.Combine(dir, "wave.txt"),
+                Enumerable.Range(0, 8).Select(Function(l) String.Concat(Enumerable.Range(8 * l, 8).Select(Function(k) (50 * Math.Sin(k / 3.0)).ToString("0.000").PadLeft(10)))))
+            Dim ms3 As String = IO.Path.Combine(dir, "site.ms3")
+            IO.File.WriteAllLines(ms3, {
+                " 1024                                9.8    0",
+                "OPT 1", "   64   64      0.02      20.0SINE", "    1wave.txt", "       1.0       0.0    0(8F10.3)", "    0", "", "    0", "",
+                "OPT 2", "         3     SITE",
+                "    1    0       2.0      17.0       0.0     120.0      0.45      0.03    0.03 1",
+                "    2    0       3.0      18.0       0.0     240.0      0.45      0.02    0.02 1",
+                "    3    0       0.0      21.0       0.0     500.0      0.45      0.01    0.01 1",
+                "OPT 3", "    3    1", "OPT 4", "    1    1       5.0      0.65"})
+            DefinitionInputData.setOption = New Byte(0) {}
+            Assert.True(ReadInputDataMS3.ReadInputData(ms3, DefinitionInputData.setOption))
+            ' The solver stand-in built into the root bin/ beside the programs.
+            Dim solver As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(New Uri(GetType(DistributionTests).Assembly.CodeBase).LocalPath), "..", "..", "..", "..", "bin", "ms3slv.exe"))
+            Assert.Equal(0, RunSolver.RunProgram(solver, ms3, True, ProcessWindowStyle.Hidden))
+            Assert.True(ReadBinaryOutput.ReadOutput(IO.Path.ChangeExtension(ms3, DefinitionOutput.U07Ext)))
+
+            ' The menu's path: the .shd next to the input, then the viewer reads it.
+            Dim ierr As Integer
+            Mdl_Shkgrp_filout.Shkgrp_filout(IO.Path.ChangeExtension(ms3, ".shd"), DefinitionInputData.inputData, DefinitionOutput.outData, ierr)
+            Assert.Equal(0, ierr)
+            Dim cd As Mdl_shkdat_get.CASE_DATA, sd(,) As Mdl_shkdat_get.SHAKE_DATA, err As Integer
+            Mdl_shkdat_get.shake_data_get(IO.Path.ChangeExtension(ms3, ".shd"), cd, sd, err)
+            Assert.Equal(0, err)
+            Assert.Equal({0.0F, -2.0F, -5.0F}, cd.dpth)
+            Assert.Equal(2, cd.nltype)
+            Dim accEF As U07Maxr = DefinitionOutput.outData.maxr.First(Function(m) m.nc1 = 101 AndAlso m.i1(1) > 0)
+            Assert.Equal(accEF.rslt(1, 1), sd(0, 0).acc(0))
+            Assert.Equal(DefinitionOutput.outData.mat.layer(2).vs, cd.vs(1, 1))
+        Finally
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+#End Region
+
 #Region "Viewer"
 
     ' Opens the file in the viewer as its Load and File > Open do (the path and the data it reads
