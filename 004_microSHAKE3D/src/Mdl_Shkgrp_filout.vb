@@ -61,7 +61,7 @@ Module Mdl_Shkgrp_filout
                     bw.Write(NameBytes(If(s > 0, EF, _2E)))
                 Next
                 For Each s As String In {My.Resources.strUnitLen, My.Resources.strUnitAcc, My.Resources.strUnitVel, My.Resources.strUnitDsp, _
-                                         My.Resources.strUnitStrs, My.Resources.strUnitStrn, My.Resources.strUnitWVel, My.Resources.strUnitDamp}
+                                         My.Resources.strUnitStrs, My.Resources.strUnitStrn, My.Resources.strUnitWVel, My.Resources.strUnitPercent}
                     bw.Write(NameBytes(s))
                 Next
 

@@ -4,8 +4,8 @@
 ' LINEAR vertical wave response of the layered column in the frequency domain (SH waves for the X
 ' and Y components, P waves for Z; small-strain modulus and damping B of each layer, no
 ' strain-compatible iteration; input at layer IN_ of option 03 as 2E or E+F) and writes
-' <input base>.U07 in the layout ReadBinaryOutput reads, with solver version 1 codes. Units: the
-' wave in cm/s2 (gal), lengths in m, moduli as GMOD; displacement in cm, strain 1 (MAXR, MAT: %).
+' <input base>.U07 in the layout ReadBinaryOutput reads, with solver version 1 codes. Units are the
+' program's (m, s, kN): the wave in m/s2, moduli as GMOD; displacement in m, strain 1 (MAXR, MAT: %).
 ' Bad input: <input base>.err with the reason, exit code 1.
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -263,11 +263,11 @@ Module Ms3Slv
                 Case 2 : s(j) = Resp(d, j, m, t) * a / (Complex.ImaginaryOne * w)
                 Case 3 : s(j) = Resp(d, j, m, t) * a / (-w * w)
                 Case Else
-                    ' du/dz with u in cm and z in m; stress = modulus * strain
+                    ' du/dz with u and z in m; stress = modulus * strain
                     Dim k As Complex = w / VStar(d, m)
                     Dim p As Complex = Complex.Exp(Complex.ImaginaryOne * k * lay(m).h / 2)
                     Dim e As Complex = eA(d)(j, m), f As Complex = fA(d)(j, m)
-                    s(j) = Complex.ImaginaryOne * k * If(t = 0, 2 * e * p, e * p - f / p) * a / (-w * w) / 100
+                    s(j) = Complex.ImaginaryOne * k * If(t = 0, 2 * e * p, e * p - f / p) * a / (-w * w)
                     If q = 41 Then s(j) *= Modulus(d, m)
             End Select
             If j > 0 AndAlso j < nfft - j Then s(nfft - j) = Complex.Conjugate(s(j))
