@@ -122,7 +122,7 @@ Public Class DistributionTests
         Assert.Equal({R.strXdir, R.strYdir, R.strZdir}, cd.wd.Select(Function(x) x.Trim()))
         Assert.Equal({0.0F, -2.0F, -5.0F}, gdata.dpth)
         Assert.Equal(R.strUnitAcc, gdata.sunt(1).Trim())
-        Assert.Equal(R.strUnitDamp, gdata.sunt(7).Trim())
+        Assert.Equal(R.strUnitPercent, gdata.sunt(7).Trim())
         ' Initial Vs from VS, or from GMOD and W when VS is 0; final Vs and damping from MAT.
         Assert.Equal({150.0F, 200.0F, 105.0F, 205.0F}, {cd.vs(0, 0), cd.vs(1, 0), cd.vs(0, 1), cd.vs(1, 1)})
         Assert.Equal({0.02F, 0.03F, 0.05F, 0.06F}, {cd.damp(0, 0), cd.damp(1, 0), cd.damp(0, 1), cd.damp(1, 1)})
