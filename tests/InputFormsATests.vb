@@ -124,6 +124,16 @@ Public Class InputFormsATests
     End Sub
 
     <Fact>
+    Public Sub Layers_DataStoredInVelocityModeReopensInVelocityMode()
+        ' A file saved in velocity mode holds a blank GMOD.
+        inputData.op02.Layer(1).GMOD = ""
+        Dim frm As InputDataOp02 = Forms.InputDataOp02
+        ShowAsMenu(frm)
+        Assert.True(frm.RadioPOM1.Checked)
+        Assert.True(frm.DataLayer.Columns("ColGMOD").ReadOnly)
+    End Sub
+
+    <Fact>
     Public Sub Curves_OKStoresThePointsEditedInTheGrid()
         Dim frm As InputDataOp08 = Forms.InputDataOp08
         ShowAsMenu(frm)

@@ -35,9 +35,9 @@ Public Class InputDataOp02
             Next
         Else
             ShowDataOp02(inputData)
-            ' The mode is taken from the first layer only. A stored GMOD of "0" is shown as a
-            ' blank cell, which converts to 0 and selects velocity mode.
-            If CDbl(DataLayer.Item("ColGMOD", 0).Value) = 0 Then
+            ' The mode is taken from the first layer only. A stored GMOD of "0" or blank is shown
+            ' as a blank cell, which counts as 0 and selects velocity mode.
+            If Val(DataLayer.Item("ColGMOD", 0).Value) = 0 Then
                 RadioPOM(1).Checked = True
             Else
                 RadioPOM(0).Checked = True
