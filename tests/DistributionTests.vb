@@ -88,27 +88,11 @@ Public Class DistributionTests
     Private Shared Function Draw(pb As PictureBox) As Integer
         Dim iok As Integer
         Mdl_Shake_draw.imgflg = 0
-        CloseBoxes(Sub() Mdl_Shake_draw.Shake_graph(pb, gdata.ndpth, gdata.dpth, gset.nlygrp, gset.laygrp, gset.idwf,
+        ModalBoxes.During(Sub() Mdl_Shake_draw.Shake_graph(pb, gdata.ndpth, gdata.dpth, gset.nlygrp, gset.laygrp, gset.idwf,
                                                     gdata.acc, gdata.vel, gdata.rdsp, gdata.strs, gdata.strn, gdata.vs, gdata.damp,
                                                     gset.isclflg, gset.sclval, gset.unit, gset.idtshw, gset.idptscl, gset.dptpos, gdata.stspos, iok))
         Return iok
     End Function
-
-    ' Closes any modal box the code opens, so that a test fails rather than waits on it.
-    Private Shared Sub CloseBoxes(act As Action)
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
 
 #Region "Writer and reader"
 
@@ -141,7 +125,7 @@ Public Class DistributionTests
         Dim inData As MS3InputData, oData As MS3Output, ierr As Integer
         SmallResults(inData, oData)
         oData.mat = New U07Mat()
-        CloseBoxes(Sub() Mdl_Shkgrp_filout.Shkgrp_filout(shd, inData, oData, ierr))
+        ModalBoxes.During(Sub() Mdl_Shkgrp_filout.Shkgrp_filout(shd, inData, oData, ierr))
         Assert.NotEqual(0, ierr)
         Assert.False(IO.File.Exists(shd))
     End Sub
@@ -217,7 +201,7 @@ Public Class DistributionTests
         Using f As New FormDistribution()
             OpenInViewer(f)
             Assert.False(f.ButtonSaveText.Enabled)
-            CloseBoxes(Sub()
+            ModalBoxes.During(Sub()
                            f.ComboDirection.SelectedIndex = 1
                            f.ComboLayerType.SelectedIndex = 1
                        End Sub)
@@ -255,7 +239,7 @@ Public Class DistributionTests
             d.RadioManual0.Checked = True
             d.TextMin0.Text = "0"
             d.TextMax0.Text = "-5"
-            CloseBoxes(Sub() GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.TextMax0, {EventArgs.Empty}))
+            ModalBoxes.During(Sub() GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.TextMax0, {EventArgs.Empty}))
             Assert.Equal("-5", d.TextMax0.Text)
             d.OK_Button.PerformClick()
         End Using

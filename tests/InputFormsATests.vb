@@ -54,14 +54,6 @@ Public Class InputFormsATests
         Application.DoEvents()
     End Sub
 
-    ' Clicks a button whose code may open a message box, and closes that box so the test goes on.
-    Private Shared Sub ClickClosingBoxes(button As Button)
-        Using closer As New Timer With {.Interval = 300, .Enabled = True}
-            AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)?.Close()
-            button.PerformClick()
-        End Using
-    End Sub
-
     ' A wave file of one header line and 5 values in (3F10.4); its peak is -5.0.
     Private Function MakeWaveFile() As String
         Dim wave As String = Path.Combine(dir, "wave.txt")
@@ -203,7 +195,7 @@ Public Class InputFormsATests
                                   shown = {dlg.LabelMax.Text, dlg.LabelMin.Text, dlg.LabelMaxAbs.Text, dlg.LabelTotalTime.Text}
                                   dlg.Close()
                               End Sub
-        ClickClosingBoxes(frm.ButtonShowWaveChart1)
+        ModalBoxes.During(AddressOf frm.ButtonShowWaveChart1.PerformClick)
         dlg.Dispose()
 
         ' Peak -5.0 scaled to 10: 1, -5, 2, 0.5, 2.5 become 2, -10, 4, 1, 5.
@@ -258,7 +250,7 @@ Public Class InputFormsATests
         For Each corners In {({"5.0", "1.0"}), ({"x", ""})}
             frm.TextBox_f1.Text = corners(0)
             frm.TextBox_f2.Text = corners(1)
-            ClickClosingBoxes(frm.ButtonOK)
+            ModalBoxes.During(AddressOf frm.ButtonOK.PerformClick)
             Assert.False(frm.IsDisposed)
             Assert.Equal(String.Empty, inputData.op01.NV)
             Assert.Equal(1, setOption.Length)

@@ -219,24 +219,10 @@ Public Class InputFormsBTests
     <InlineData("MenuOp19")>
     Public Sub Menu_WithoutLayers_RefusesWithErrMsgSetOp05(menuName As String)
         DefinitionInputData.inputData.op02.ML = 0
-        Dim shown As New List(Of String)
-        Dim closer As New Timer With {.Interval = 50}
-        AddHandler closer.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not f.Modal Then Continue For
-                    Dim textField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
-                    f.Close()
-                Next
-            End Sub
-        closer.Start()
-        Try
+        Using boxes As New ModalBoxes()
             CType(main.GetType().GetProperty(menuName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ToolStripMenuItem).PerformClick()
-        Finally
-            closer.Stop()
-        End Try
-        Assert.Equal({Global.microSHAKE_3D.My.Resources.Resources.errMsgSetOp05}, shown)
+            Assert.Equal({Global.microSHAKE_3D.My.Resources.Resources.errMsgSetOp05}, boxes.Texts)
+        End Using
         Assert.Empty(main.MdiChildren)
     End Sub
 

@@ -95,7 +95,7 @@ Public Class RunSolverTests
     Public Sub CheckReadU07_RefusesMissingOlderAndNonKS1Results()
         Dim ms3 As String = OpenInput()
         Dim u07 As String = Path.ChangeExtension(ms3, DefinitionOutput.U07Ext)
-        Using main As New MS3DMain(), boxes As New MessageBoxAnswer()
+        Using main As New MS3DMain(), boxes As New ModalBoxes(answer:=True)
             Dim check = Function() CBool(GetType(MS3DMain).GetMethod("CheckReadU07", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {ms3, True}))
             ReadBinaryOutput.isOutputRead = False
             Assert.False(check())
@@ -151,29 +151,5 @@ Public Class RunSolverTests
         DefinitionInputData.inputDataFile = ms3
         Return ms3
     End Function
-
-    ' Answers the program's message boxes (Yes, OK) while a call on this thread shows them, and keeps
-    ' the texts of the OK-only ones (errors)
-    Private NotInheritable Class MessageBoxAnswer
-        Implements IDisposable
-        Private ReadOnly tmr As New System.Windows.Forms.Timer With {.Interval = 100}
-        Friend ReadOnly Errors As New List(Of String)
-
-        Sub New()
-            AddHandler tmr.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToArray()
-                        Dim buttons = f.Controls.OfType(Of Button)().ToArray()
-                        If buttons.Length = 1 Then Errors.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                        buttons.First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
-                    Next
-                End Sub
-            tmr.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmr.Dispose()
-        End Sub
-    End Class
 
 End Class

@@ -237,19 +237,8 @@ Public Class SfprpgrpTests
             ReadMs3()
             ChooseSet(0, 3)
             Frm.画像出力ToolStripMenuItem.Enabled = True
-            ' smpre exits nonzero on a file without option 08; its message box is closed by a timer.
-            Dim tmr As New Timer() With {.Interval = 300}
-            AddHandler tmr.Tick, Sub()
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                         If f IsNot Frm Then f.Close()
-                                     Next
-                                 End Sub
-            tmr.Start()
-            Try
-                ReadMs3(False)
-            Finally
-                tmr.Dispose()
-            End Try
+            ' smpre exits nonzero on a file without option 08; its message box is closed.
+            ModalBoxes.During(Sub() ReadMs3(False))
             Assert.Empty(Frm.prp_TreeView.Nodes)
             Assert.Equal(0, igrpnum)
             Assert.False(Frm.画像出力ToolStripMenuItem.Enabled)
