@@ -105,8 +105,16 @@ Public Class InputFormsBTests
         Dim form As New InputDataOp05Op17Op18Op19()
         form.opNo = 5
         Open(form)
-        ' Layer 2, E+F column: "1" (middle of layer); every other cell stays "-".
-        form.DataOp05(1, 1).Value = CByte(1)
+        ' Layer 2, E+F column: "1" (middle of layer) picked in the cell's list; every other cell
+        ' stays "-".
+        Dim g As DataGridView = form.DataOp05
+        ' Mono makes the form's binding context on its first use, which ends that first edit.
+        Assert.NotNull(g.BindingContext)
+        g.CurrentCell = g(1, 1)
+        g.BeginEdit(True)
+        CType(g.EditingControl, ComboBox).SelectedItem = Global.microSHAKE_3D.My.Resources.Resources.op05_LP5A_1
+        Assert.True(g.EndEdit())
+        Assert.Equal(Global.microSHAKE_3D.My.Resources.Resources.op05_LP5A_1, g(1, 1).FormattedValue)
         form.ButtonOK.PerformClick()
 
         With DefinitionInputData.inputData.op05(2)
@@ -124,7 +132,7 @@ Public Class InputFormsBTests
         Open(form)
         form.TextKIJUNL.Text = "3"
         form.RadioKIJUNT1.Checked = True
-        form.DataOp05(0, 0).Value = CByte(0)
+        form.DataOp05(0, 0).Value = Global.microSHAKE_3D.My.Resources.Resources.op05_LP5A_0
         form.ButtonOK.PerformClick()
 
         ' Reference type 1, 2E column, top of layer: entry 3.
@@ -156,6 +164,17 @@ Public Class InputFormsBTests
         AssertOptionSet(9)
         Assert.Equal({"    2    1", "    2         1    0    0  200      0.02         5", "       0.5       1.5"},
                      SavedCards("OPT 9"))
+    End Sub
+
+    <Fact>
+    Public Sub Op09_FlagsReadFromTheFile_ShowTicked()
+        ' Layer 3, base: acceleration and displacement on, velocity off.
+        Dim ms3 As String = Path.Combine(dir, "op09.ms3")
+        File.WriteAllLines(ms3, Ms3Lines.Take(Ms3Lines.Length - 1).Concat(
+            {"OPT 9", "    3    0", "    1         1    0    1  100      0.01        10", "       0.5", "*--- END"}))
+        Assert.True(ReadInputDataMS3.ReadInputData(ms3, DefinitionInputData.setOption))
+        Dim g As DataGridView = Open(Global.microSHAKE_3D.My.MyProject.Forms.InputDataOp09).DataOp09
+        Assert.Equal({True, False, True}, {g("ColKA", 2).Value, g("ColKV", 2).Value, g("ColKD", 2).Value})
     End Sub
 
     <Fact>

@@ -133,6 +133,21 @@ Public Class MainCoreTests
         Assert.Equal(SavedLines(saved1), SavedLines(saved2))
     End Sub
 
+    ' File > Close on edited data, then Cancel at the save prompt: the data stay open.
+    <Fact>
+    Public Sub Close_CancelAtTheSavePrompt_KeepsTheDataOpen()
+        Dim ms3 As String = MakeFile("site.ms3", Ms3Lines)
+        Using main As New MS3DMain(), boxes As New ModalBoxes()
+            DefinitionInputData.inputDataFile = ms3
+            main.isEdited = True
+            main.MenuClose.Enabled = True
+            main.MenuClose.PerformClick()
+            Assert.Equal({Global.microSHAKE_3D.My.Resources.Resources.msgSaveData}, boxes.Texts)
+            Assert.Equal(ms3, DefinitionInputData.inputDataFile)
+            Assert.True(main.isEdited AndAlso main.MenuClose.Enabled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Save_WithoutNFLG_KeepsOBPOnReopen()
         Assert.True(ReadMs3(MakeFile("site.ms3", Ms3Lines)))

@@ -140,6 +140,15 @@ Public Class ResourcesTests
             Assert.Equal("1.5", grid(0, 2).Value)
             Assert.Equal("3.1416", grid(1, 2).Value)
 
+            ' Copy rows 1 and 2 (blank, then 1.5) and paste them into rows 0 and 1: each row of the
+            ' block lands in its own row.
+            grid.ClearSelection()
+            For Each c As DataGridViewCell In {grid(0, 1), grid(1, 1), grid(0, 2), grid(1, 2)} : c.Selected = True : Next
+            main.MenuItemCopy_Click(Nothing, EventArgs.Empty)
+            grid.ClearSelection() : grid(0, 0).Selected = True
+            main.MenuItemPaste_Click(Nothing, EventArgs.Empty)
+            Assert.Equal({"", "", "1.5", "3.1416"}, {grid(0, 0).Value, grid(1, 0).Value, grid(0, 1).Value, grid(1, 1).Value})
+
             ' Select all, then delete blanks every cell.
             main.MenuItemSelAll_Click(Nothing, EventArgs.Empty)
             Assert.Equal(6, grid.SelectedCells.Count)

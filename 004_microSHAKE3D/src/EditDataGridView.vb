@@ -69,7 +69,7 @@ L0:
         Dim sarr As String()
         Dim cbArr As String()
         Dim s As String
-        For Each s In Split(Clipboard.GetText, vbCrLf)
+        For Each s In Split(Clipboard.GetText.TrimEnd(vbCr, vbLf).Replace(vbCrLf, vbLf), vbLf)
             cbArr = Split(s, vbTab)
             l.Add(cbArr)
         Next

@@ -248,7 +248,7 @@ Public Class InputDataOp01Op03
 
         ' A nonzero start time locks the end time. Only one of XF and XMAX is meant to be used per
         ' wave.
-        If Value = Nothing OrElse Value = CStr(0) Then
+        If Value = Nothing OrElse Val(Value) = 0 Then
             TextXMAX(index).Enabled = True
         Else
             TextXMAX(index).Enabled = False
@@ -265,7 +265,7 @@ Public Class InputDataOp01Op03
         Dim index As Integer = GetIndexFromControl(sender, "TextXMAX")
         Dim Value As String = TextXMAX(index).Text.Trim()
 
-        If Value = Nothing OrElse Value = CStr(0) Then
+        If Value = Nothing OrElse Val(Value) = 0 Then
             TextXF(index).Enabled = True
         Else
             ' A nonzero XMAX locks XF only while XF is blank or zero, so an XF already entered

@@ -14,7 +14,7 @@ Public Class InputDataOp05Op17Op18Op19
     Sub New()
         dataHeader = {My.Resources.op05_LL5, "2E", "E+F"}
         dLP5A = {My.Resources.op05_LP5A_0, My.Resources.op05_LP5A_1, "-"}
-        ' 0xFF is the "-" (not set) value. Clear fills cells with it, and SetDataOp05 skips any
+        ' 0xFF is the "-" (not set) value. Clear fills cells with "-", and SetDataOp05 skips any
         ' cell holding it.
         vLP5A = {0, 1, &HFF}
         ml = inputData.op02.ML
@@ -145,30 +145,18 @@ Public Class InputDataOp05Op17Op18Op19
     ''' <param name="dgv">ＤＡＴＡグリッドビュー</param>
     ''' <remarks></remarks>
     Private Sub InitializeOp05DataGrid(ByRef dgv As DataGridView, ByVal ML As Integer)
-        Dim dt As DataTable
         Dim cbc0 As DataGridViewComboBoxColumn
         Dim cbc1 As DataGridViewComboBoxColumn
         Dim i As Integer
 
         Call EditDataGridView.ClearDataGridView(dgv)
 
-        dt = New DataTable("LP5A")
-        With dt
-            .Columns.Add("Display", GetType(String))
-            .Columns.Add("Value", GetType(Byte))
-            ' "-" is listed first. Both combo columns share this table.
-            .Rows.Add(dLP5A(2), vLP5A(2))
-            .Rows.Add(dLP5A(0), vLP5A(0))
-            .Rows.Add(dLP5A(1), vLP5A(1))
-        End With
-
         cbc0 = New DataGridViewComboBoxColumn
         With cbc0
             .HeaderText = dataHeader(1)
             .Name = "LT5A0"
-            .DataSource = dt
-            .ValueMember = "Value"
-            .DisplayMember = "Display"
+            ' The cells hold the names, "-" listed first; SetDataOp05 turns them into values.
+            .Items.AddRange(dLP5A(2), dLP5A(0), dLP5A(1))
         End With
         dgv.Columns.Add(cbc0)
 
@@ -176,9 +164,7 @@ Public Class InputDataOp05Op17Op18Op19
         With cbc1
             .HeaderText = dataHeader(2)
             .Name = "LT5A1"
-            .DataSource = dt
-            .ValueMember = "Value"
-            .DisplayMember = "Display"
+            .Items.AddRange(dLP5A(2), dLP5A(0), dLP5A(1))
         End With
         dgv.Columns.Add(cbc1)
 
@@ -228,7 +214,7 @@ Public Class InputDataOp05Op17Op18Op19
                         Exit For
                     Else
                         ' LT5 picks the column (0 or 1) and LL5 the 1-based layer row.
-                        dgv.Item(CByte(.LT5(j)), CInt(.LL5(j)) - 1).Value = CByte(.LP5(j))
+                        dgv.Item(CByte(.LT5(j)), CInt(.LL5(j)) - 1).Value = dLP5A(CByte(.LP5(j)))
                     End If
                 Next
             End With
@@ -243,7 +229,7 @@ Public Class InputDataOp05Op17Op18Op19
     Private Sub ClearDataOp05(ByRef dgv As DataGridView)
         For c As Integer = 0 To dgv.ColumnCount - 1
             For r As Integer = 0 To dgv.RowCount - 1
-                dgv.Item(c, r).Value = vLP5A(2)
+                dgv.Item(c, r).Value = dLP5A(2)
             Next
         Next
     End Sub
@@ -270,8 +256,8 @@ Public Class InputDataOp05Op17Op18Op19
 
         ' Default: column 0 is unset and column 1 takes the first setting on every layer.
         For r As Integer = 0 To dgv.RowCount - 1
-            dgv.Item(0, r).Value = vLP5A(2)
-            dgv.Item(1, r).Value = vLP5A(0)
+            dgv.Item(0, r).Value = dLP5A(2)
+            dgv.Item(1, r).Value = dLP5A(0)
         Next
     End Sub
 
@@ -300,16 +286,17 @@ Public Class InputDataOp05Op17Op18Op19
 
         For c As Integer = 0 To 1
             For r As Integer = 1 To ML
-                If dgv.Item(c, r - 1).Value = CByte(&HFF) Then
+                Dim lp As Byte = vLP5A(Array.IndexOf(dLP5A, dgv.Item(c, r - 1).Value))
+                If lp = CByte(&HFF) Then
                     Continue For
                 Else
                     Select Case opNo
                         Case 19
                             ' The target entry depends on the column and the chosen setting; for
                             ' option 19 it also depends on the reference type.
-                            index = setIndexOp19(CInt(kijunT), c, CInt(dgv.Item(c, r - 1).Value))
+                            index = setIndexOp19(CInt(kijunT), c, CInt(lp))
                         Case Else
-                            index = setIndex(c, CInt(dgv.Item(c, r - 1).Value))
+                            index = setIndex(c, CInt(lp))
                     End Select
 
                     With op05(index)
@@ -332,7 +319,7 @@ Public Class InputDataOp05Op17Op18Op19
                         ' row.
                         .LL5(CInt(.MAXDAT)) = r
                         .LT5(CInt(.MAXDAT)) = c
-                        .LP5(CInt(.MAXDAT)) = dgv.Item(c, r - 1).Value
+                        .LP5(CInt(.MAXDAT)) = lp
 
                     End With
                 End If

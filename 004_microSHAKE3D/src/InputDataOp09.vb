@@ -237,9 +237,9 @@ Public Class InputDataOp09
                 ' This only ever ticks a box and never clears one, so it relies on the grid having
                 ' just been cleared in InitializeOp09DataGrid.
                 dgv(ColLT1_(.LT1), LL1).Value = True
-                dgv("ColKA", LL1).Value = .KA
-                dgv("ColKV", LL1).Value = .KV
-                dgv("ColKD", LL1).Value = .KD
+                dgv("ColKA", LL1).Value = (.KA = "1")
+                dgv("ColKV", LL1).Value = (.KV = "1")
+                dgv("ColKD", LL1).Value = (.KD = "1")
                 dgv("ColN", LL1).Value = .N
                 dgv("ColT1", LL1).Value = .T1
                 dgv("ColTN", LL1).Value = .TN

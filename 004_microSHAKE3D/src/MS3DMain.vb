@@ -769,7 +769,7 @@ Public Class MS3DMain
     Private Function CloseInputData() As Boolean
         ' Child windows are closed, with a save prompt if the data are edited, before the file
         ' name, flags and menus are reset.
-        CloseSubForm()
+        If CloseSubForm() = False Then Return False
         InitializeFormMSMain()
         Return True
     End Function

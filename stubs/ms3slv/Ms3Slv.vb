@@ -37,6 +37,9 @@ Module Ms3Slv
     Function Main(ByVal args() As String) As Integer
         If args.Length = 0 Then Return 1
         Dim inFile As String = Path.GetFullPath(args(0))
+        ' No worker threads for the FFT: under Mono a process that used the thread pool now and then
+        ' hangs on its way out, after the .U07 is written.
+        MathNet.Numerics.Control.UseSingleThread()
         Try
             ReadMs3(inFile)
             For d As Integer = 1 To 3
