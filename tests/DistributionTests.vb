@@ -267,6 +267,52 @@ Public Class DistributionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Viewer_FileOpenOfAFileTheReaderRefusesLeavesTheViewerAsItWas()
+        IO.File.WriteAllText(shd, "not a distribution file")
+        gdata = New Graph_Data : gset = New Graph_Setting   ' as before the first file
+        Using f As New FormDistribution(), tmr As New Timer With {.Interval = 100}
+            f.Show()
+            ' Types the file into the open dialog's name box and presses Open.
+            AddHandler tmr.Tick, Sub()
+                                     For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                         dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = shd
+                                         dlg.AcceptButton.PerformClick()
+                                     Next
+                                 End Sub
+            tmr.Start()
+            f.MenuOpen.PerformClick()
+            Assert.Empty(f.ComboDirection.Items)
+            Assert.False(f.ButtonSaveText.Enabled)
+        End Using
+        Assert.Null(gset.idwf)
+        Assert.Null(gdata.sunt)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_CancelLeavesTheSettingsAsTheyWere()
+        SetSmallData()
+        Using d As New DialogSetting()
+            d.Show()
+            d.TextDrawNo1.Text = "0"
+            d.Cancel_Button.PerformClick()
+        End Using
+        Assert.Equal({1, 2, 3, 4, 5, 6, 7}, gset.idwf)
+    End Sub
+
+    <Fact>
+    Public Sub SaveValues_WritesTheDampingInPercentAsTheChartShowsIt()
+        SetSmallData()
+        Dim csv As String = IO.Path.ChangeExtension(shd, ".csv")
+        Using f As New FormDistribution()
+            GetType(FormDistribution).GetMethod("write_text_data", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {csv, gdata})
+        End Using
+        Dim rows() As String = IO.File.ReadAllLines(csv)
+        IO.File.Delete(csv)
+        Assert.Equal({"%", "%"}, rows(1).Split(","c).Skip(9))
+        Assert.Equal({"2,6", "2,5", "3,4"}, rows.Skip(2).Take(3).Select(Function(r) String.Join(",", r.Split(","c).Skip(9))))
+    End Sub
+
 #End Region
 
 End Class

@@ -8,8 +8,8 @@ Public Class DialogSetting
 
 #Region " 機能変数宣言 "
     ''' <summary>
-    ''' Working settings changed by the handlers. Load takes them from gset and Apply assigns them
-    ''' back.
+    ''' Working settings changed by the handlers. Load takes a copy of gset and Apply assigns a copy
+    ''' back, so the arrays are never shared with gset.
     ''' </summary>
     Private ed_Gset As Graph_Setting
     ''' <summary>
@@ -44,7 +44,7 @@ Public Class DialogSetting
     ''' <remarks></remarks>
     Private Sub ButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApply.Click
         If blnEditFlg = False Then Exit Sub
-        gset = ed_Gset
+        gset = CopySetting(ed_Gset)
         blnEditFlg = False
     End Sub
 
@@ -60,7 +60,7 @@ Public Class DialogSetting
     ''' <remarks></remarks>
     Private Sub DialogSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.ed_Gset = gset
+        Me.ed_Gset = CopySetting(gset)
 
         ' Index 0 is depth on the range page and altitude on the unit page; 1 to 7 are the
         ' figures. Order and display-value controls exist only for 1 to 7.
@@ -401,6 +401,19 @@ Public Class DialogSetting
     ''' <remarks></remarks>
     Private Function TextUnit(ByVal index As Integer) As TextBox
         Return DirectCast(TabPageUnit.Controls("TextUnit" & index.ToString), TextBox)
+    End Function
+
+    ''' <summary>
+    ''' 描画設定の複写 (配列も複写する)
+    ''' </summary>
+    Private Function CopySetting(ByVal gs As Graph_Setting) As Graph_Setting
+        gs.idwf = DirectCast(gs.idwf.Clone(), Integer())
+        gs.isclflg = DirectCast(gs.isclflg.Clone(), Integer())
+        gs.sclval = DirectCast(gs.sclval.Clone(), Single(,))
+        gs.idtshw = DirectCast(gs.idtshw.Clone(), Integer())
+        gs.dptpos = DirectCast(gs.dptpos.Clone(), Single())
+        gs.unit = DirectCast(gs.unit.Clone(), String())
+        Return gs
     End Function
 
     Private Function GetIndexFromControl(ByVal sender As Object, ByVal baseName As String) As Integer

@@ -33,7 +33,7 @@ Public Class FormDistribution
                                gdata.acc, gdata.vel, gdata.rdsp, gdata.strs, gdata.strn, gdata.vs, gdata.damp, _
                                gset.isclflg, gset.sclval, gdata.sunt, gset.idtshw, gset.idptscl, gset.dptpos, gdata.stspos, iok)
 
-            Get_ShakeData(binaryPath, case_dt, shake_dt)
+            If Get_ShakeData(binaryPath, case_dt, shake_dt) = False Then Exit Sub
 
             'グラフィック用パラメータの設定
             redim_graph_setting(gset)
@@ -74,7 +74,7 @@ Public Class FormDistribution
             End With
 
             'バイナリ データを取得する
-            Get_ShakeData(binaryPath, case_dt, shake_dt)
+            If Get_ShakeData(binaryPath, case_dt, shake_dt) = False Then Exit Sub
 
             'グラフィック用パラメータの設定
             redim_graph_setting(gset)
@@ -320,7 +320,7 @@ Public Class FormDistribution
                 If i < gd.ndpth - 1 Then
                     line &= "," & gd.strs(i).ToString & "," & gd.strn(i).ToString & _
                         "," & gd.vs(i, 0).ToString & "," & gd.vs(i, 1).ToString & _
-                        "," & gd.damp(i, 0).ToString & "," & gd.damp(i, 1).ToString
+                        "," & CSng(CDec(gd.damp(i, 0)) * 100).ToString & "," & CSng(CDec(gd.damp(i, 1)) * 100).ToString
                 End If
 
                 ReDim Preserve lines(lines.Length)
@@ -368,9 +368,9 @@ Public Class FormDistribution
         End With
 
         ' The buttons and menus are enabled only when both a direction and a layer type are
-        ' chosen. An empty Text compares equal to Nothing.
-        If Me.ComboDirection.Text <> Nothing AndAlso _
-            Me.ComboLayerType.Text <> Nothing Then
+        ' chosen from the lists; typed text leaves SelectedIndex at -1.
+        If Me.ComboDirection.SelectedIndex >= 0 AndAlso _
+            Me.ComboLayerType.SelectedIndex >= 0 Then
 
             Set_cmd_Enabled(True)
 
