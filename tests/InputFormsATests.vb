@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports microSHAKE_3D
 Imports microSHAKE_3D.DefinitionInputData
 Imports Xunit
@@ -217,6 +218,22 @@ Public Class InputFormsATests
         Assert.Equal("16.0", dlg.y2_max.Text)
         Assert.Equal("8.0", dlg.y2_mid.Text)
         dlg.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CurveChart_ACapturedChartPanelHoldsTheChartsPixels()
+        Dim dlg As DialogCurveChart = Forms.DialogCurveChart
+        dlg.curveData = inputData.op08.Curve(1)
+        ShowAsMenu(dlg)
+        dlg.CopyToolStripMenuItem.PerformClick()
+        ' The image the clipboard hands over when another program asks for it.
+        Dim img As Bitmap = GetType(CaptureCopyPrintRoutines).GetField("copyImage", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        dlg.Close()
+
+        ' The chart, a picture box in the panel: its frame's bottom line and white inside.
+        Dim box As Rectangle = dlg.CurvePictureBox.Bounds
+        Assert.Equal(Color.Black.ToArgb(), img.GetPixel(box.Left + 1, box.Bottom - 2).ToArgb())
+        Assert.Equal(Color.White.ToArgb(), img.GetPixel(box.Left + 10, box.Top + 10).ToArgb())
     End Sub
 
     <Fact>

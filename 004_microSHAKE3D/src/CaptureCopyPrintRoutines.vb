@@ -6,25 +6,32 @@ Imports System.Drawing.Printing
 Module CaptureCopyPrintRoutines
 
     Private printImage As Image
+    Private copyImage As Image
     Private printLines() As String
     Private printLineNo As Integer
 
     ''' <summary>
-    ''' パネルの画像（子コントロールを含む）
+    ''' パネルの画像（子コントロールを含む、画面からコピー）
     ''' </summary>
     Private Function CapturePanel(ByVal panel As Panel) As Bitmap
-        Dim bmp As New Bitmap(panel.Width, panel.Height)
-        panel.DrawToBitmap(bmp, New Rectangle(0, 0, panel.Width, panel.Height))
+        ' Mono's DrawToBitmap leaves out the child controls, so the part of the panel that the
+        ' window shows is copied from the screen.
+        Dim rect As Rectangle = Rectangle.Intersect(panel.Bounds, panel.Parent.ClientRectangle)
+        Dim bmp As New Bitmap(rect.Width, rect.Height)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.CopyFromScreen(panel.Parent.PointToScreen(rect.Location), Point.Empty, rect.Size)
+        End Using
         Return bmp
     End Function
 
     ''' <summary>
-    ''' パネルの画像をクリップボードへコピー
+    ''' パネルの画像をクリップボードへコピー（画像は次のコピーまで保持）
     ''' </summary>
     Friend Sub CopyPanel(ByVal panel As Panel)
-        Using bmp As Bitmap = CapturePanel(panel)
-            Clipboard.SetImage(bmp)
-        End Using
+        ' Mono's clipboard hands the image over only when another program asks for it.
+        If copyImage IsNot Nothing Then copyImage.Dispose()
+        copyImage = CapturePanel(panel)
+        Clipboard.SetImage(copyImage)
     End Sub
 
     ''' <summary>
@@ -58,8 +65,15 @@ Module CaptureCopyPrintRoutines
     End Sub
 
     Private Sub pd_PrintTextPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        ' A fixed-pitch font keeps the columns of the list aligned.
-        Using font1 As New Font(FontFamily.GenericMonospace, 9)
+        ' A fixed-pitch font keeps the columns of the list aligned; 9 pt or smaller, so that the
+        ' widest line fits the margin width.
+        Dim size As Single = 9
+        Using font0 As New Font(FontFamily.GenericMonospace, 9)
+            For Each line As String In printLines
+                size = Math.Min(size, 9 * e.MarginBounds.Width / e.Graphics.MeasureString(line, font0).Width)
+            Next
+        End Using
+        Using font1 As New Font(FontFamily.GenericMonospace, size)
             Dim Y As Single = e.MarginBounds.Y
             Do While printLineNo < printLines.Length AndAlso Y + font1.Height <= e.MarginBounds.Bottom
                 e.Graphics.DrawString(printLines(printLineNo), font1, Brushes.Black, e.MarginBounds.X, Y)

@@ -160,7 +160,7 @@ Partial Class DialogWaveChart
         Me.LabelMax.BackColor = System.Drawing.Color.Transparent
         Me.LabelMax.Cursor = System.Windows.Forms.Cursors.Default
         Me.LabelMax.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.LabelMax.Location = New System.Drawing.Point(6, 20)
+        Me.LabelMax.Location = New System.Drawing.Point(42, 20)
         Me.LabelMax.Margin = New System.Windows.Forms.Padding(0)
         Me.LabelMax.Name = "LabelMax"
         Me.LabelMax.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -175,7 +175,7 @@ Partial Class DialogWaveChart
         Me.LabelMin.BackColor = System.Drawing.Color.Transparent
         Me.LabelMin.Cursor = System.Windows.Forms.Cursors.Default
         Me.LabelMin.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.LabelMin.Location = New System.Drawing.Point(6, 208)
+        Me.LabelMin.Location = New System.Drawing.Point(42, 208)
         Me.LabelMin.Margin = New System.Windows.Forms.Padding(0)
         Me.LabelMin.Name = "LabelMin"
         Me.LabelMin.RightToLeft = System.Windows.Forms.RightToLeft.No
