@@ -108,8 +108,6 @@ Public Class InputFormsBTests
         ' Layer 2, E+F column: "1" (middle of layer) picked in the cell's list; every other cell
         ' stays "-".
         Dim g As DataGridView = form.DataOp05
-        ' Mono makes the form's binding context on its first use, which ends that first edit.
-        Assert.NotNull(g.BindingContext)
         g.CurrentCell = g(1, 1)
         g.BeginEdit(True)
         CType(g.EditingControl, ComboBox).SelectedItem = Global.microSHAKE_3D.My.Resources.Resources.op05_LP5A_1

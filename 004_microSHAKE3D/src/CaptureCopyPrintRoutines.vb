@@ -65,21 +65,31 @@ Module CaptureCopyPrintRoutines
     End Sub
 
     Private Sub pd_PrintTextPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        ' A fixed-pitch font keeps the columns of the list aligned; 9 pt or smaller, so that the
-        ' widest line fits the margin width.
-        Dim size As Single = 9
-        Using font0 As New Font(FontFamily.GenericMonospace, 9)
-            For Each line As String In printLines
-                size = Math.Min(size, 9 * e.MarginBounds.Width / e.Graphics.MeasureString(line, font0).Width)
-            Next
-        End Using
-        Using font1 As New Font(FontFamily.GenericMonospace, size)
-            Dim Y As Single = e.MarginBounds.Y
-            Do While printLineNo < printLines.Length AndAlso Y + font1.Height <= e.MarginBounds.Bottom
-                e.Graphics.DrawString(printLines(printLineNo), font1, Brushes.Black, e.MarginBounds.X, Y)
-                Y += font1.Height
-                printLineNo += 1
-            Loop
+        ' Mono's printing draws text larger than MeasureString says, so the page's lines are drawn
+        ' into a white image of the margin size (three times finer) that is printed like the charts.
+        Using bmp As New Bitmap(e.MarginBounds.Width * 3, e.MarginBounds.Height * 3)
+            bmp.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.ScaleTransform(3, 3)
+                ' A fixed-pitch font keeps the columns of the list aligned; 9 pt or smaller, so that
+                ' the widest line fits the margin width.
+                Dim size As Single = 9
+                Using font0 As New Font(FontFamily.GenericMonospace, 9)
+                    For Each line As String In printLines
+                        size = Math.Min(size, 9 * e.MarginBounds.Width / g.MeasureString(line, font0).Width)
+                    Next
+                End Using
+                Using font1 As New Font(FontFamily.GenericMonospace, size)
+                    Dim Y As Single = 0
+                    Do While printLineNo < printLines.Length AndAlso Y + font1.Height <= e.MarginBounds.Height
+                        g.DrawString(printLines(printLineNo), font1, Brushes.Black, 0, Y)
+                        Y += font1.Height
+                        printLineNo += 1
+                    Loop
+                End Using
+            End Using
+            e.Graphics.DrawImage(bmp, e.MarginBounds)
         End Using
         e.HasMorePages = printLineNo < printLines.Length
     End Sub

@@ -68,6 +68,8 @@ Public Class InputDataOp05Op17Op18Op19
 
         Me.ShowDataOp05(Me.DataOp05, op05171819)
         Me.ButtonOK.Select()
+        ' Mono ends the first cell edit when it makes the form's binding context, so it is made here.
+        Dim bc As BindingContext = Me.BindingContext
     End Sub
 
     ''' <summary>
