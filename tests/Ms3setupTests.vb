@@ -25,6 +25,27 @@ Public Class Ms3setupTests
     End Sub
 
     <Fact>
+    Public Sub Form_ListsEachOfFiveInstallersPresentOnItsOwnLabel()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "ms3setup_" & Guid.NewGuid().ToString("N"))
+        For Each exe As String In {"mshake3d\setup.exe", "mshake3db\setup.exe", "ShakeReport\setup.exe", "Hasp\HASPUserSetup.exe", "NetHASPLM\lmsetup.exe"}
+            Directory.CreateDirectory(Path.Combine(dir, exe.Split("\"c)(0)))
+            File.WriteAllText(Path.Combine(dir, exe.Replace("\"c, Path.DirectorySeparatorChar)), "")
+        Next
+        Dim cwd As String = Directory.GetCurrentDirectory()
+        Try
+            Directory.SetCurrentDirectory(dir)
+            Using f As New ms3setup.ms3setupForm()
+                f.Show()
+                Assert.Equal("■ NetHASP ライセンスマネージャ", f.Controls("Label5").Text)
+                Assert.Equal(".\NetHASPLM\lmsetup.exe", f.Controls("Label5").Tag)
+            End Using
+        Finally
+            Directory.SetCurrentDirectory(cwd)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RunProgram_WaitsUntilTheInstallerHasExited()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "ms3setup_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)

@@ -37,6 +37,8 @@ Partial Class ms3setupForm
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
         Me.PnlTitle.SuspendLayout()
         CType(Me.mSlogo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PnlFENSABEX.SuspendLayout()
@@ -170,7 +172,7 @@ Partial Class ms3setupForm
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(60, 234)
+        Me.Label2.Location = New System.Drawing.Point(60, 225)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(38, 12)
         Me.Label2.TabIndex = 9
@@ -180,12 +182,32 @@ Partial Class ms3setupForm
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(60, 270)
+        Me.Label3.Location = New System.Drawing.Point(60, 252)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(38, 12)
         Me.Label3.TabIndex = 10
         Me.Label3.Text = "Label3"
         Me.Label3.Visible = False
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(60, 279)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(38, 12)
+        Me.Label4.TabIndex = 11
+        Me.Label4.Text = "Label4"
+        Me.Label4.Visible = False
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(60, 306)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(38, 12)
+        Me.Label5.TabIndex = 12
+        Me.Label5.Text = "Label5"
+        Me.Label5.Visible = False
         '
         'ms3setupForm
         '
@@ -193,6 +215,8 @@ Partial Class ms3setupForm
         Me.ClientSize = New System.Drawing.Size(540, 383)
         Me.Controls.Add(Me.LblSt)
         Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.EndInst)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label2)
@@ -228,5 +252,7 @@ Partial Class ms3setupForm
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
 
 End Class

@@ -67,7 +67,7 @@ Module ms3setupModule
     Friend lExitCode As Integer   ' ExitCode
     Friend Function RunProgram(ByVal exeNm As String, ByVal winSt As System.Diagnostics.ProcessWindowStyle) As Boolean
         Dim ret As Boolean = False
-        Dim Pc As New System.Diagnostics.Process()
+        Using Pc As New System.Diagnostics.Process()
         With Pc
             With .StartInfo
                 .FileName = exeNm
@@ -79,16 +79,18 @@ Module ms3setupModule
             .Start()
             ' Each wait lasts up to Int32.MaxValue milliseconds, about 24.8 days, before checking
             ' again.
-            Do Until .WaitForExit(Int32.MaxValue)
-                If .HasExited = False Then
-                    lExitCode = .ExitCode
+            Do
+                If .WaitForExit(Int32.MaxValue) = False Then
+                    ' 終了していない場合、再び待つ
                 Else
                     ' 終了している場合
+                    lExitCode = .ExitCode
                     ret = True
                     Exit Do
                 End If
             Loop
         End With
+        End Using
 
         Return (ret)
 
