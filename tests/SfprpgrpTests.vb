@@ -53,10 +53,10 @@ Public Class SfprpgrpTests
     End Function
 
     ''' <summary>Reads a .ms3 with two curves (SAND and 粘土) into the module, as the read button does.</summary>
-    Private Shared Function ReadMs3(Optional ByVal opt8 As Boolean = True) As String
+    Private Shared Function ReadMs3(Optional ByVal opt8 As Boolean = True, Optional ByVal name As String = "in.ms3") As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "sfprpgrp_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        Dim f As String = Path.Combine(dir, "in.ms3")
+        Dim f As String = Path.Combine(dir, name)
         Dim s As String = "*---- test" & vbCrLf & "    5" & Space(25) & "     9.800    0" & vbCrLf
         If opt8 Then
             s &= "OPT 8" & vbCrLf & "    2" & Space(25) & "curves" & vbCrLf &
@@ -217,6 +217,19 @@ Public Class SfprpgrpTests
             Assert.Equal("1,1.0000E-05,8.0000E-06", skl(9))
             Assert.Equal("2,粘土", ipl(4).TrimEnd())
             Assert.Equal("1,1.0000E-03,8.0000E-01,3.0000E+00", ipl(9))
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReadAndInterpolation_TakeAPathWithSpaces()
+        InHelpers(Sub()
+            Using boxes As New ModalBoxes()
+                ReadMs3(, "in  put.ms3")
+                Assert.Empty(boxes.Texts)
+                ChooseSet(0, 3)
+                Assert.Empty(boxes.Texts)
+                Assert.Equal(0.75, ggitpl(10), 12)
+            End Using
         End Sub)
     End Sub
 

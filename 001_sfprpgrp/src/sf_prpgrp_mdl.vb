@@ -227,6 +227,7 @@ Module sf_prpgrp_mdl
 			My.Computer.FileSystem.DeleteFile(sinpdat)
 
 		Catch ex As Exception
+			FileClose(ifile)
 			MsgBox("例外が発生しました。" & vbCrLf & ex.Message)
 			irtn = 1
 		End Try
@@ -280,6 +281,7 @@ Module sf_prpgrp_mdl
 			My.Computer.FileSystem.DeleteFile(sinpdat)
 
 		Catch ex As Exception
+			FileClose(ifile)
 			MsgBox("例外が発生しました。" & vbCrLf & ex.Message)
 			irtn = 1
 		End Try
@@ -385,7 +387,7 @@ Module sf_prpgrp_mdl
 
 			sexefile = sexefile + "\smpre.exe"
 			psi.StartInfo.FileName = sexefile
-			psi.StartInfo.Arguments = inpdat.ToString + " " + sf_prpgrp_frm.inpdt_txtbox.Text
+			psi.StartInfo.Arguments = inpdat.ToString + " """ + sf_prpgrp_frm.inpdt_txtbox.Text + """"
 			psi.StartInfo.ErrorDialog = True
 			psi.StartInfo.ErrorDialogParentHandle = sf_prpgrp_frm.Handle
 			psi.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -471,7 +473,7 @@ Module sf_prpgrp_mdl
 			psi.StartInfo.FileName = sexefile
 			' Arguments: inpdat, input path, 1-based set number, interpolation code, extrapolation
 			' code.
-			psi.StartInfo.Arguments = inpdat.ToString + " " + sf_prpgrp_frm.inpdt_txtbox.Text + " " + (ipl_no + 1).ToString + " " + intplno(ipl_no).ToString + " " + iextplno(ipl_no).ToString
+			psi.StartInfo.Arguments = inpdat.ToString + " """ + sf_prpgrp_frm.inpdt_txtbox.Text + """ " + (ipl_no + 1).ToString + " " + intplno(ipl_no).ToString + " " + iextplno(ipl_no).ToString
 			psi.StartInfo.ErrorDialog = True
 			psi.StartInfo.ErrorDialogParentHandle = sf_prpgrp_frm.Handle
 			psi.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -1218,9 +1220,10 @@ Module sf_prpgrp_mdl
 
 			If igg0_axsflg = 1 Then
 				dyang = dygam
-				' A largest G/G0 at or below 1 gets a fixed step of 0.2 with five divisions
-				' instead of grp_sclcal.
+				' A largest G/G0 at or below 1 gets a fixed top of 1 and step of 0.2 with five
+				' divisions instead of grp_sclcal.
 				If (dygam - 1.0) <= 1.0E-5 Then
+					dyang = 1.0
 					dyspn = 0.2
 					iangle = 5
 				Else
@@ -1573,6 +1576,7 @@ Module sf_prpgrp_mdl
 		Dim sbuf As String
 		Dim ipos As Integer
 		Dim sosfilname As String
+		Dim osfl As System.IO.StreamWriter = Nothing
 
 		Try
 
@@ -1589,7 +1593,7 @@ Module sf_prpgrp_mdl
 				End If
 			End If
 
-			Dim osfl As New System.IO.StreamWriter( _
+			osfl = New System.IO.StreamWriter( _
 			  sosfilname, False, _
 			  System.Text.Encoding.GetEncoding("shift_jis"))
 
@@ -1629,6 +1633,7 @@ Module sf_prpgrp_mdl
 			osfl.Close()
 
 		Catch ex As Exception
+			If osfl IsNot Nothing Then osfl.Close()
 			MsgBox("例外が発生しました。" & vbCrLf & ex.Message)
 			irtn = 1
 		End Try
@@ -1641,6 +1646,7 @@ Module sf_prpgrp_mdl
 		Dim sbuf As String
 		Dim ipos As Integer
 		Dim sosfilname As String
+		Dim osfl As System.IO.StreamWriter = Nothing
 
 		Try
 
@@ -1657,7 +1663,7 @@ Module sf_prpgrp_mdl
 				End If
 			End If
 
-			Dim osfl As New System.IO.StreamWriter( _
+			osfl = New System.IO.StreamWriter( _
 			  sosfilname, False, _
 			  System.Text.Encoding.GetEncoding("shift_jis"))
 
@@ -1695,6 +1701,7 @@ Module sf_prpgrp_mdl
 			osfl.Close()
 
 		Catch ex As Exception
+			If osfl IsNot Nothing Then osfl.Close()
 			MsgBox("例外が発生しました。" & vbCrLf & ex.Message)
 			irtn = 1
 		End Try
