@@ -166,6 +166,47 @@ Public Class InputFormsATests
     End Sub
 
     <Fact>
+    Public Sub InputWave_ClearedCornersAreDropped_AndTheChartWantsEveryEntry()
+        inputData.op03.IN_ = "1" : inputData.op03.INT_ = "0"
+        With inputData.op30
+            .NSCL = "2" : .F1 = "0.1" : .F2 = "0.2" : .NSCH = "2" : .F3 = "20.0" : .F4 = "25.0"
+        End With
+        Dim frm As InputDataOp01Op03 = OpenWaveWindow(MakeWaveFile())
+        ' A row checked again while NV or NSKIP is blank can't start the chart.
+        For Each box As TextBox In {frm.TextNV, frm.TextNSKIP1}
+            Dim text As String = box.Text
+            box.Text = ""
+            frm.CheckINWFLG1.Checked = False : frm.CheckINWFLG1.Checked = True
+            frm.ButtonShowWaveChart1.PerformClick()
+            box.Text = text
+        Next
+        frm.ComboMA.Text = "8"
+        For Each box As TextBox In {frm.TextBox_f1, frm.TextBox_f2, frm.TextBox_f3, frm.TextBox_f4} : box.Text = "" : Next
+        frm.ButtonOK.PerformClick()
+
+        Assert.True(frm.IsDisposed)
+        With inputData.op30
+            Assert.Equal({"0", "", "", "0", "", ""}, {.NSCL, .F1, .F2, .NSCH, .F3, .F4})
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub WaveText_ALowercaseExponentIsFound()
+        Dim wave As String = Path.Combine(dir, "wave_e.txt")
+        File.WriteAllText(wave, "  1.000e+01  2.000e+01" & vbLf)
+        Dim frm As InputDataOp01Op03 = OpenWaveWindow(wave)
+        Dim dlg As DialogWaveText = Forms.DialogWaveText
+        AddHandler dlg.Shown, Sub()
+                                  dlg.ListWaveText.SelectedIndex = 0
+                                  dlg.ButtonSetFMT.PerformClick()
+                              End Sub
+        frm.ButtonShowWaveData1.PerformClick()
+        dlg.Dispose()
+
+        Assert.Equal("(2F11.3)", frm.TextFMT1.Text)
+    End Sub
+
+    <Fact>
     Public Sub WaveText_SelectedLineSetsFormatAndLinesToSkip()
         Dim frm As InputDataOp01Op03 = OpenWaveWindow(MakeWaveFile())
         frm.TextFMT1.Text = ""

@@ -149,6 +149,15 @@ Public Class ResourcesTests
             main.MenuItemPaste_Click(Nothing, EventArgs.Empty)
             Assert.Equal({"", "", "1.5", "3.1416"}, {grid(0, 0).Value, grid(1, 0).Value, grid(0, 1).Value, grid(1, 1).Value})
 
+            ' Text from a spreadsheet ends with a line break, which adds no blank row; with no cell
+            ' selected, Paste does nothing.
+            Clipboard.SetText("2.5" & vbTab & "7" & vbCrLf)
+            grid.ClearSelection() : grid(0, 1).Selected = True
+            main.MenuItemPaste_Click(Nothing, EventArgs.Empty)
+            grid.ClearSelection()
+            main.MenuItemPaste_Click(Nothing, EventArgs.Empty)
+            Assert.Equal({"2.5", "7", "1.5"}, {grid(0, 1).Value, grid(1, 1).Value, grid(0, 2).Value})
+
             ' Select all, then delete blanks every cell.
             main.MenuItemSelAll_Click(Nothing, EventArgs.Empty)
             Assert.Equal(6, grid.SelectedCells.Count)

@@ -164,7 +164,8 @@ Public Class DialogCurveChart
             e.Graphics.DrawLine(Pens.Blue, Xnew(LauZahl - 1), _
                                         Y1new(LauZahl - 1) * curve1Y, _
                                         Xnew(LauZahl), Y1new(LauZahl) * curve1Y)
-            e.Graphics.DrawLine(Pens.Red, Xnew(LauZahl - 1), _
+            ' A curve 2 without a positive peak would lie on the bottom frame, and is not drawn.
+            If YOrdMax > 0 Then e.Graphics.DrawLine(Pens.Red, Xnew(LauZahl - 1), _
                                         Y2new(LauZahl - 1) * curve2Y, _
                                         Xnew(LauZahl), Y2new(LauZahl) * curve2Y)
         Next LauZahl
@@ -189,6 +190,7 @@ Public Class DialogCurveChart
         'draw key texts for both curves
         e.Graphics.DrawString(My.Resources.lblDlgCurveY1, textFont, Brushes.Black, txtPos1)
         e.Graphics.DrawString(My.Resources.lblDlgCurveY2, textFont, Brushes.Black, txtPos2)
+        textFont.Dispose()
 
         'set labels
         LabelX.Text = My.Resources.lblDlgCurveX

@@ -85,7 +85,7 @@ Public Class DialogWaveText
             End If
         Next
         'поиск:
-        Dot_InEx = InStr(line, chDot) : End_InEx = InStr(line, chE)
+        Dot_InEx = InStr(line, chDot) : End_InEx = InStr(line, chE, CompareMethod.Text)
         ' Without an exponent the field ends after the last fraction digit. With one, it ends
         ' after the exponent digits, and the sign after E is skipped. NB counts the digits after
         ' the dot, up to the field end or E.

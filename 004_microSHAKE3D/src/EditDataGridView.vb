@@ -34,19 +34,20 @@ Module EditDataGridView
         On Error GoTo L0
         ' Copy runs first so the clipboard holds the values before they are blanked. If copying
         ' raises an error, nothing is deleted.
-        menuCopy(dgv) : menuDel(dgv)
+        If menuCopy(dgv) Then menuDel(dgv)
 L0:
     End Sub
 
-    Friend Sub menuCopy(ByRef dgv As DataGridView)
+    Friend Function menuCopy(ByRef dgv As DataGridView) As Boolean
         On Error GoTo L0
         Clipboard.Clear()
         ' Without header text the clipboard holds only tab- and line-separated values, the layout
         ' menuPaste splits.
         dgv.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
         Clipboard.SetDataObject(dgv.GetClipboardContent())
+        menuCopy = True
 L0:
-    End Sub
+    End Function
 
     Friend Sub menuDel(ByRef dgv As DataGridView)
         On Error GoTo L0
@@ -63,7 +64,7 @@ L0:
     End Sub
 
     Friend Sub menuPaste(ByRef dgv As DataGridView)
-        If Not Clipboard.ContainsText Then Exit Sub
+        If Not Clipboard.ContainsText OrElse dgv.SelectedCells.Count = 0 Then Exit Sub
         'source list
         Dim l As New ArrayList
         Dim sarr As String()

@@ -187,8 +187,8 @@ Public Class InputDataOp01Op03
 
         Dim index As Integer = GetIndexFromControl(sender, "ButtonShowWaveChart")
 
-        ' The chart is refused only when NSKIP and FMT are both blank.
-        If TextNSKIP(index).Text.Trim() = Nothing And TextFMT(index).Text.Trim() = Nothing Then
+        ' The chart is refused when NSKIP or FMT is blank.
+        If TextNSKIP(index).Text.Trim() = Nothing Or TextFMT(index).Text.Trim() = Nothing Then
             ShowErrorMessageBox(My.Resources.errMsgOp01WaveChart)
             Exit Sub
         End If
@@ -511,7 +511,7 @@ Public Class InputDataOp01Op03
 
         ButtonShowWaveData(index).Enabled = isChecked
 
-        ButtonShowWaveChart(index).Enabled = isChecked
+        ButtonShowWaveChart(index).Enabled = isChecked AndAlso CheckForShowWaveChart(index)
 
 
         TextXF(index).Enabled = isChecked
@@ -659,6 +659,7 @@ Public Class InputDataOp01Op03
             ' NSCL counts low corners: 0 when f1 and f2 are both blank, 1 when only f1 is set, and
             ' 2 otherwise.
             inData.op30.NSCL = 0
+            inData.op30.F1 = String.Empty : inData.op30.F2 = String.Empty
         ElseIf TextBox_f1.Text = String.Empty And TextBox_f2.Text = String.Empty Then
             inData.op30.NSCL = 0
             inData.op30.F1 = String.Empty
@@ -678,6 +679,7 @@ Public Class InputDataOp01Op03
         If TextBox_f3.Text = String.Empty And TextBox_f4.Text = String.Empty Then
             ' NSCH follows the same rule for f3 and f4.
             inData.op30.NSCH = 0
+            inData.op30.F3 = String.Empty : inData.op30.F4 = String.Empty
         ElseIf TextBox_f3.Text = String.Empty And TextBox_f4.Text = String.Empty Then
             inData.op30.NSCH = 0
             inData.op30.F3 = String.Empty

@@ -93,6 +93,7 @@ Public Class InputDataOp08
 			' List items are 0-based while curves are 1-based.
 			Me.ListCurve.Items(CInt(.NSOILT) - 1).Selected = True
 			Me.ListCurve.Select()
+			RemoveHandler ListCurve.Click, AddressOf ListCurve_SelectedIndexChanged
 			AddHandler ListCurve.Click, AddressOf ListCurve_SelectedIndexChanged
 		End With
 
