@@ -476,7 +476,7 @@ Module ReadInputDataMS3
                 GetInputData = GetInputDataOp1621(inData.op16op21, inData.op02, line, cardNo, lineNo)
             Case 17
                 ' G/G-normalized shear modulus reduction curve and strain dependent damping ratio data
-                GetInputData = GetInputDataOp05171819(inData.op17, inData.op02, line, cardNo, lineNo)
+                GetInputData = GetInputDataOp05171819(inData.op17, inData.op02, line, cardNo, lineNo, DefinitionInputData.optionNo)
             Case 18
                 ' G/G-normalized shear modulus reduction curve and strain dependent damping ratio data
                 GetInputData = GetInputDataOp05171819(inData.op18, inData.op02, line, cardNo, lineNo)
@@ -1984,9 +1984,10 @@ L0:
 
                 ' Resize array and Exit this Function and Go to next operand
                 If CInt(.LIN) < 0 Then
-                    ' A negative LIN or LOUT removes the entry just added and sets header mode,
-                    ' but the result stays False, so the read ends.
+                    ' A negative LIN or LOUT removes the entry just added, ends the option and
+                    ' returns True.
                     ReDim Preserve inData.op15(ind - 1)
+                    GetInputDataOp15 = True
                     ' Enter out of option card
                     DefinitionInputData.isOptionCard = True
                     Exit Try
@@ -2009,6 +2010,7 @@ L0:
 
                 If CInt(.LOUT) < 0 Then
                     ReDim Preserve inData.op15(ind - 1)
+                    GetInputDataOp15 = True
                     ' Enter out of option card
                     DefinitionInputData.isOptionCard = True
                     Exit Try
@@ -2126,11 +2128,11 @@ L0:
                     .KEYMAX = Byte.MinValue
                 Else
                     ' Print type of maximum strain or time history
-                    Dim xx As Byte = Byte.Parse(Mid(line, fmtNo, 5))
                     If Mid(line, fmtNo, 5).Trim = Nothing Then
                         ' Set keymax to 0
                         .KEYMAX = 0
                     Else
+                        Dim xx As Byte = Byte.Parse(Mid(line, fmtNo, 5))
                         .KEYMAX = Mid(line, fmtNo, 5).Trim
                     End If
 

@@ -107,7 +107,7 @@ Module ReadInputDataMSK
       Case Is = 16
         GetMskInputData = GetMskInputDataOp16(mskInData, line, lineNo)
       Case Is = 17
-        GetMskInputData = GetMskInputDataOp05171819(mskInData.op17, line, cardNo, lineNo)
+        GetMskInputData = GetMskInputDataOp05171819(mskInData.op17, line, cardNo, lineNo, DefinitionInputData.optionNo)
       Case Is = 18
         GetMskInputData = GetMskInputDataOp05171819(mskInData.op18, line, cardNo, lineNo)
       Case Is = 19
@@ -822,9 +822,9 @@ GetMskInputDataOp08Card3Error:
         GetMskInputDataOp09 = GetMskInputDataOp09Card1(mskInData, line)
       Case 2
         GetMskInputDataOp09 = GetMskInputDataOp09Card2(mskInData, line)
-      Case 3
-        ' Card 3 ends the option itself, so cardNo is not advanced.
-        Return GetMskInputDataOp09Card3(mskInData, line)
+      Case Else
+        ' Card 3 holds six depths a line; the line with the ND-th depth ends the option.
+        GetMskInputDataOp09 = GetMskInputDataOp09Card3(mskInData, line, cardNo - 3)
     End Select
 
     cardNo += 1
@@ -894,6 +894,7 @@ GetMskInputDataOp09Card1Error:
         Exit Function
       End If
       .Initialize()
+      .RedimPreserve()
       p = p + 5
       ' Columns: KP 6-10, KAV 11-15, KPL 16-20, KPER 21-25, N 26-30, T1 31-40, TN 41-50, all
       ' required.
@@ -921,8 +922,9 @@ GetMskInputDataOp09Card2Error:
   ''' <summary>オプションナンバーOp09のカード3入力データ入力</summary>
   ''' <param name="mskInData">入力データ</param>
   ''' <param name="line">1行のデータ</param>
+  ''' <param name="nCont">先行する継続行の数</param>
   ''' <remarks></remarks>
-  Private Function GetMskInputDataOp09Card3(ByRef mskInData As MSKInputData, ByVal line As String) As Boolean
+  Private Function GetMskInputDataOp09Card3(ByRef mskInData As MSKInputData, ByVal line As String, ByVal nCont As Integer) As Boolean
     Dim index As Integer                                          '     x=配列番号
     Dim i As Integer                                              'カウンター
     Dim p As Integer                                              'データ開始位置(DATA_STARTING_POINT)
@@ -936,10 +938,10 @@ GetMskInputDataOp09Card2Error:
       p = 1
 
       '     .ZLD[I]を読み込み,x=Nless/Card(number)
-      For i = 1 To .ND
-        p = 10 * (i - 1) + 1
+      For i = 6 * nCont + 1 To .ND
+        p = 10 * (i - 6 * nCont - 1) + 1
         .ZLD(i) = CSng(Mid$(line, p, 10))
-        If i = 6 Then
+        If i = 6 * nCont + 6 Then
           'for cards with more than 6
           Exit For
         End If
@@ -949,7 +951,7 @@ GetMskInputDataOp09Card2Error:
     End With
 
     GetMskInputDataOp09Card3 = True
-    DefinitionInputData.isOptionCard = True
+    DefinitionInputData.isOptionCard = (mskInData.op09(index).ND <= 6 * nCont + 6)
 
 GetMskInputDataOp09Card3Error:
 
@@ -1117,7 +1119,7 @@ GetMskInputDataOp14Error:
       If .LIN < 0 Then
         ReDim Preserve mskInData.op15(index - 1)
         DefinitionInputData.isOptionCard = True
-        Exit Function
+        Return True
       End If
       p = p + 5
       .LINT = CByte(Mid$(line, p, 5))
@@ -1126,7 +1128,7 @@ GetMskInputDataOp14Error:
       If .LOUT < 0 Then
         ReDim Preserve mskInData.op15(index - 1)
         DefinitionInputData.isOptionCard = True
-        Exit Function
+        Return True
       End If
       p = p + 5
       .LOTP = CByte(Mid$(line, p, 5))
@@ -1450,7 +1452,7 @@ GetMskInputDataOp16Error:
         .LLGS(CInt(.MAXDAT)) = CStr(mskOp16(i).LLGS)
         ' All entries in one slot share the same LLGS, so sorting LLL alone keeps the pairs
         ' consistent.
-        System.Array.Sort(.LLL)
+        System.Array.Sort(.LLL, 1, CInt(.MAXDAT), Comparer(Of String).Create(Function(a, b) CInt(a).CompareTo(CInt(b))))
       End With
     Next   'i
     For j = 1 To 4

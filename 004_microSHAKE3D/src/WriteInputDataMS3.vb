@@ -244,7 +244,7 @@ L0:
                 ' A row holding only ML is padded to 75 columns, so NFLG starts after the two
                 ' blanks at column 78.
                 Case 10 : lines(rowNum) &= Space(65)
-                Case Is <= 65 : lines(rowNum) &= Space(10)
+                Case Is <= 65 : lines(rowNum) &= Space(75 - LenB(lines(rowNum)))
             End Select
             lines(rowNum) &= Space(2) & inData.op02.NFLG.PadLeft(3)
         End If
@@ -541,9 +541,8 @@ L0:
             ' line numbers
             lineNo = CInt(.MAXDAT) \ 15
             If CInt(.MAXDAT) Mod 15 > 0 Then lineNo += 1
-            ' Only two blocks follow, so the extra reserved slots stay empty until later writers
-            ' fill them.
-            ReDim Preserve lines(rowNum + lineNo * 3)
+            ' Two blocks of lineNo rows plus the spare slot.
+            ReDim Preserve lines(rowNum + lineNo * 2)
             ' J terms
             For lineJK = 1 To lineNo
                 xNo = 0
