@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports Xunit
 Imports microSHAKE_3D
 Imports CheckHasp.CheckHasp
@@ -145,6 +146,61 @@ Public Class MainCoreTests
             Assert.Equal({Global.microSHAKE_3D.My.Resources.Resources.msgSaveData}, boxes.Texts)
             Assert.Equal(ms3, DefinitionInputData.inputDataFile)
             Assert.True(main.isEdited AndAlso main.MenuClose.Enabled)
+        End Using
+    End Sub
+
+    ' File > New on new data that hold edits asks to save them first: Cancel keeps them and their window.
+    <Fact>
+    Public Sub NewData_OnEditedNewData_AsksFirst_CancelKeepsThem()
+        Using main As New MS3DMain(), boxes As New ModalBoxes()
+            main.MenuNewData.PerformClick()
+            main.isEdited = True
+            main.MenuNewData.PerformClick()
+            Assert.Equal({Global.microSHAKE_3D.My.Resources.Resources.msgSaveData}, boxes.Texts)
+            Assert.True(main.isEdited)
+            Assert.Single(main.MdiChildren)
+        End Using
+    End Sub
+
+    ' A write that fails (its folder is gone by then) keeps the edits at File > Save, at Yes to the
+    ' save prompts of File > Close and of closing the window, and stops Analysis > Run before it starts.
+    <Fact>
+    Public Sub SaveWriteFails_EditsStayAndRunStops()
+        Assert.True(ReadMs3(MakeFile("site.ms3", Ms3Lines)))
+        Dim gone As String = Path.Combine(dir, "gone")
+        Dim texts As New List(Of String)
+        Dim closed As Boolean
+        Using main As New MS3DMain(), tmr As New Timer With {.Interval = 100}
+            ' Yes or OK in the message boxes; the save dialog saves into gone, removed right after.
+            AddHandler tmr.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                                         Dim box As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                         If box Is Nothing Then
+                                             Directory.CreateDirectory(gone)
+                                             f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.Combine(gone, "site.ms3")
+                                             f.AcceptButton.PerformClick()
+                                             Directory.Delete(gone)
+                                         Else
+                                             texts.Add(CStr(box.GetValue(f)))
+                                             f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            AddHandler main.FormClosed, Sub() closed = True
+            DefinitionInputData.inputDataFile = Path.Combine(gone, "site.ms3")
+            main.isEdited = True
+            main.MenuSave.PerformClick()
+            main.MenuClose.PerformClick()
+            main.MenuRun.PerformClick()
+            Dim h As IntPtr = main.Handle   ' as shown, without the licence check of Load
+            main.Close()
+            Assert.False(closed)
+            Assert.True(main.isEdited)
+            Assert.Equal(Path.Combine(gone, "site.ms3"), DefinitionInputData.inputDataFile)
+            ' Save; Close; Run (confirmation, save first); closing the window: each ends in the write error.
+            Assert.Equal(8, texts.Count)
+            Assert.Equal({0, 2, 5, 7}, Enumerable.Range(0, 8).Where(Function(i) texts(i).StartsWith(Global.microSHAKE_3D.My.Resources.Resources.errMsgWriteData)))
         End Using
     End Sub
 

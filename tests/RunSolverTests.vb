@@ -91,6 +91,38 @@ Public Class RunSolverTests
         Next
     End Sub
 
+    ' Analysis > Run's dialog: the solver's end closes it with OK on the window's own thread; Cancel
+    ' closes it at once and stops the solver (here sh running a long sleep), keeping Cancel and 100.
+    <Fact>
+    Public Sub DialogRunning_SolverEndClosesWithOK_CancelStays()
+        OpenInput()
+        RunSolver.solvExe = SolverExe
+        RunSolver.solvRtn = 255
+        Dim closingThread As Integer
+        Using dlg As New DialogRunning(), pump As New Timer With {.Interval = 500, .Enabled = True}
+            AddHandler dlg.FormClosing, Sub() closingThread = Threading.Thread.CurrentThread.ManagedThreadId
+            Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+        End Using
+        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, closingThread)
+        Assert.Equal(0, RunSolver.solvRtn)
+
+        DefinitionInputData.inputDataFile = Path.Combine(dirs(0), "slow.sh")
+        File.WriteAllText(DefinitionInputData.inputDataFile, "exec sleep 30" & vbLf)
+        RunSolver.solvExe = "/bin/sh"
+        RunSolver.solvProc = Nothing
+        Using dlg As New DialogRunning(), tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub() If RunSolver.solvProc IsNot Nothing Then dlg.ButtonCancel.PerformClick()
+            tmr.Start()
+            Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
+            tmr.Stop()
+            Assert.True(RunSolver.solvProc.WaitForExit(5000))
+            Threading.Thread.Sleep(500)
+            Application.DoEvents()
+            Assert.Equal(DialogResult.Cancel, dlg.DialogResult)
+        End Using
+        Assert.Equal(100, RunSolver.solvRtn)
+    End Sub
+
     <Fact>
     Public Sub CheckReadU07_RefusesMissingOlderAndNonKS1Results()
         Dim ms3 As String = OpenInput()

@@ -54,8 +54,12 @@ Public Class DialogRunning
             ' -10 marks an exception from RunProgram, apart from the 100 set on cancel.
             solvRtn = -10 ' unbekannter Fehler - Kann eigentlich nicht vorkommen
         End Try
-        EffectTimer.Stop()
-        DialogResult = DialogResult.OK
+        ' Nach Abbruch ist der Dialog schon geschlossen, sonst wird er auf dem UI-Thread geschlossen
+        If solvRtn = 100 Then Exit Sub
+        BeginInvoke(Sub()
+                        EffectTimer.Stop()
+                        DialogResult = DialogResult.OK
+                    End Sub)
     End Sub
     Private Sub ButtonCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonCancel.Click
         ' --- Rückgabewert mit Cancel ---

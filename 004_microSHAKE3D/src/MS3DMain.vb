@@ -55,10 +55,10 @@ Public Class MS3DMain
         If Not isEdited Then Exit Sub
         Select Case ShowQuestionMessageBox(My.Resources.msgSaveData, MessageBoxButtons.YesNoCancel)
             Case vbYes
-                ' If the save dialog is cancelled or the path is rejected, closing is cancelled so
-                ' the edits stay.
+                ' If the save dialog is cancelled, the path is rejected or the write fails, closing is
+                ' cancelled so the edits stay.
                 If SaveMSFile() Then
-                    WriteMSFile()
+                    e.Cancel = Not WriteMSFile()
                 Else
                     e.Cancel = True
                 End If
@@ -112,7 +112,7 @@ Public Class MS3DMain
 
 #Region " Open., Save., File Operations "
     Private Sub MenuNewData_Click(sender As Object, e As EventArgs) Handles MenuNewData.Click
-        If isInputFileOpened Then
+        If MenuClose.Enabled Then
             If CloseInputData() = False Then
                 Exit Sub
             End If
@@ -213,6 +213,7 @@ Public Class MS3DMain
                     OpenSubForm(My.Forms.InputDataOp02)
             End Select
         End If
+        MenuSave.Enabled = isInputFileOpened
         MenuNewSave.Enabled = isInputFileOpened
     End Sub
 
@@ -221,7 +222,7 @@ Public Class MS3DMain
         If inputDataFile = Nothing Then
             MenuNewSave.PerformClick()
         Else
-            WriteMSFile()
+            If WriteMSFile() = False Then Exit Sub
             isEdited = False
             ReadBinaryOutput.isOutputRead = False
             SetFormMSMainText(isEdited)
@@ -361,7 +362,8 @@ Public Class MS3DMain
             End Select
         End If
 
-        ' Edited data must be saved before the run. Cancelling the save dialog cancels the run.
+        ' Edited data must be saved before the run. Cancelling the save dialog or a failed write
+        ' cancels the run.
         If isEdited Then
             ShowInfoMessageBox(My.Resources.msgSaveData)
             If SaveMSFile() Then
@@ -371,6 +373,7 @@ Public Class MS3DMain
                         isEdited = False
                         SetFormMSMainText(isEdited)
                     Case False
+                        Exit Sub
                 End Select
             Else
                 Exit Sub
@@ -666,7 +669,8 @@ Public Class MS3DMain
 
     ''' <summary>
     ''' Cancel returns False with every child window left open. No closes them and discards the
-    ''' edits. Any other answer saves first and returns False if the save dialog is cancelled.
+    ''' edits. Any other answer saves first and returns False if the save dialog is cancelled or
+    ''' the write fails.
     ''' </summary>
     Private Function CloseSubForm() As Boolean
         If isEdited Then
@@ -675,7 +679,7 @@ Public Class MS3DMain
                 Case vbCancel
                     Return False
                 Case Else
-                    If SaveMSFile() Then WriteMSFile() Else Return False
+                    If Not (SaveMSFile() AndAlso WriteMSFile()) Then Return False
             End Select
         End If
         For Each frm As Form In Me.MdiChildren
@@ -750,7 +754,12 @@ Public Class MS3DMain
 
     Private Function WriteMSFile() As Boolean
         Const IsSuccess As Boolean = True
-        Dim result As Boolean = WriteInputDataMS3.WriteInputData(inputDataFile, inputData)
+        Dim result As Boolean
+        ' A write that throws, e.g. into a folder that is gone, fails as a False result does.
+        Try
+            result = WriteInputDataMS3.WriteInputData(inputDataFile, inputData)
+        Catch ex As Exception
+        End Try
         Select Case result
             Case False
                 Dim strOpNoStr As String = String.Format(strOpNo, optionNo)

@@ -132,7 +132,7 @@ Public Class OutputList
         If savdlg.ShowDialog() = DialogResult.OK Then
             File.WriteAllText(savdlg.FileName, Me.TextOutList.Text)
         End If
-        savdlg = Nothing
+        savdlg.Dispose()
     End Sub
 
 #End Region

@@ -282,6 +282,8 @@ Module ReadBinaryOutput
                 n = fs.Read(bytData, 0, bytData.Length)
             End If
 
+            ' A short read means the file ends inside this section, so its last marker is missing.
+            If n < bytData.Length Then Return False
             ' Sections with any other tag are read in full and then dropped.
             Select Case name
                 Case "WAVE"
