@@ -248,11 +248,43 @@ Public Class DistributionTests
     End Sub
 
     <Fact>
+    Public Sub Settings_ARejectedDepthBottomIsNotKept()
+        SetSmallData()
+        Using d As New DialogSetting()
+            d.Show()
+            d.RadioManual0.Checked = True
+            d.TextMin0.Text = "-2"
+            d.TextMax0.Text = "0"
+            ModalBoxes.During(Sub() GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.TextMax0, {EventArgs.Empty}))
+            Assert.Equal("", d.TextMax0.Text)
+            d.OK_Button.PerformClick()
+        End Using
+        Assert.Equal({-2.0F, -9.0F}, gset.dptpos)
+    End Sub
+
+    <Fact>
     Public Sub Drawing_ReorderedPanelsKeepTheirManualScale()
         SetSmallData()
         gset.idwf(0) = 2 : gset.idwf(1) = 1
         gset.isclflg(0) = 2 : gset.sclval(0, 1) = 500
         Assert.Equal(0, Draw(New PictureBox With {.Size = New Size(900, 460)}))
+    End Sub
+
+    <Fact>
+    Public Sub Drawing_DepthLabelsKeepTheirLeadingDigits()
+        ' Elevations from 15 m down to 2 m: the top label 15.0 is a digit wider than the base's 2.0.
+        SetSmallData()
+        gdata.dpth = {15, 10, 5, 2} : InitSettings()
+        Dim pb As New PictureBox With {.Size = New Size(900, 460)}
+        Assert.Equal(0, Draw(pb))
+        Dim bmp As Bitmap = DirectCast(pb.Image, Bitmap)
+        ' The ground line (gray) and the frame bottom (black) just right of the frame's left side.
+        Dim yTop As Integer = Enumerable.Range(0, 460).First(Function(y) bmp.GetPixel(92, y).ToArgb() = Color.Gray.ToArgb())
+        Dim yBase As Integer = Enumerable.Range(0, 460).Last(Function(y) bmp.GetPixel(92, y).ToArgb() = Color.Black.ToArgb())
+        ' The width of the ink of the depth label beside a line, left of the frame.
+        Dim ink = Function(y0 As Integer) Enumerable.Range(40, 50).Where(Function(x) Enumerable.Range(y0 - 3, 7).Any(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.5)).ToArray()
+        Dim top() As Integer = ink(yTop), bas() As Integer = ink(yBase)
+        Assert.True(top.Last() - top.First() > bas.Last() - bas.First() + 4)
     End Sub
 
     <Fact>

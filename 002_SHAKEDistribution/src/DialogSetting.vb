@@ -284,6 +284,7 @@ Public Class DialogSetting
                     Dim msg As String = "The range specification of the depth direction is reverse."
                     MessageBox.Show(msg, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextMax(0).Text = ""
+                    ed_Gset.dptpos(1) = gset.dptpos(1)
                 End If
             Else
                 ed_Gset.sclval(index - 1, 1) = CSng(Val(Trim(TextMax(index).Text)))

@@ -243,6 +243,7 @@ Public Class FormDistribution
 
         e.Graphics.DrawImage(img, X, Y, e.MarginBounds.Width, img.Height * swRate)
         e.HasMorePages = False
+        font1.Dispose() : font2.Dispose()
 
     End Sub
 

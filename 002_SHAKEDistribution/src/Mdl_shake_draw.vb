@@ -1021,7 +1021,7 @@ Module Mdl_Shake_draw
                 ' label uses the same decimals and width.
                 Xcharpos = InStr(sclnum, ".", CompareMethod.Binary)
                 If Xcharpos > 0 And iwfcnt > Xcharpos Then SIZELEN = iwfcnt - Xcharpos '小数点以下の桁数
-                iwfcnt = NUMLEN
+                iwfcnt = Math.Max(NUMLEN, Len(Format(dpth(0), "0." & New String("0"c, SIZELEN))))
                 Call yval_chg(dpth(0), iwfcnt, SIZELEN, sclnum)
                 xsC = ix - (iwfcnt * nsclfnt * 0.8)
                 ysC = ymin - Myobj.Font.Size
@@ -1050,11 +1050,11 @@ Module Mdl_Shake_draw
                 NUMLEN = iwfcnt : SIZELEN = 0
                 Xcharpos = InStr(sclnum, ".", CompareMethod.Binary)
                 If Xcharpos > 0 And iwfcnt > Xcharpos Then SIZELEN = iwfcnt - Xcharpos   '小数点以下の桁数
-                iwfcnt = NUMLEN
+                iwfcnt = Math.Max(NUMLEN, Len(Format(dptpos(0), "0." & New String("0"c, SIZELEN))))
                 dpthd = Math.Abs(dptpos(0) - dpth(iloop))
                 ' The range top and bottom get their own labels only when they do not coincide
                 ' with a row depth, which already has a label.
-                If dpthd > 10 ^ (-1 * Xcharpos) Then
+                If dpthd > 10 ^ (-1 * SIZELEN) Then
                     Call yval_chg(dptpos(0), iwfcnt, SIZELEN, sclnum)
                     xsC = ix - (iwfcnt * nsclfnt * 0.8)
                     ysC = ymin - Myobj.Font.Size
@@ -1068,7 +1068,7 @@ Module Mdl_Shake_draw
                     Myimg.DrawString(sclnum, Myobj.Font, Brushes.Black, xsC, ysC)
                 Next
                 dpthd1 = Math.Abs(dptpos(1) - dpth(jloop))
-                If dpthd1 > 10 ^ (-1 * Xcharpos) Then
+                If dpthd1 > 10 ^ (-1 * SIZELEN) Then
                     Call yval_chg(dptpos(1), iwfcnt, SIZELEN, sclnum)
                     yp = ymin - scrn_spn * (dptpos(1) - dptpos(0))
                     xsC = ix - (iwfcnt * nsclfnt * 0.8)
@@ -1542,6 +1542,7 @@ Module Mdl_Shake_draw
             ' whatever had been drawn before the failure stays on the image.
             MsgBox("There was error drawing distribution diagram." & ControlChars.NewLine & ex.Message)
             irtn = 1
+            strfmt.Dispose() : pn_grp.Dispose() : If Not Myimg Is Nothing Then Myimg.Dispose()
         End Try
     End Sub
 End Module
