@@ -302,7 +302,7 @@ Public Class DistributionTests
     <Fact>
     Public Sub Viewer_FileOpenOfAFileTheReaderRefusesLeavesTheViewerAsItWas()
         IO.File.WriteAllText(shd, "not a distribution file")
-        gdata = New Graph_Data : gset = New Graph_Setting   ' as before the first file
+        gdata = New Graph_Data : gset = New Graph_Setting : Mdl_Shake_draw.imgflg = 0   ' as before the first file
         Using f As New FormDistribution(), tmr As New Timer With {.Interval = 100}
             f.Show()
             ' Types the file into the open dialog's name box and presses Open.
