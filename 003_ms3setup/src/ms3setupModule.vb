@@ -41,9 +41,7 @@ Module ms3setupModule
     Friend Sub CheckInstallItem()
 
         Dim i As Integer
-        Dim iItemSu As Integer
 
-        iItemSu = 0
         i = 0
         ' SetItem must run first. Relative paths resolve against the current working directory,
         ' not the launcher's folder.
