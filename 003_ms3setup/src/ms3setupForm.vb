@@ -3,7 +3,7 @@ Public Class ms3setupForm
 
     Dim fontOfLabel As New System.Drawing.Font("MS UI Gothic", 9, FontStyle.Bold)
 
-    Private Sub mSsetupMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ms3setupForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The finish button takes the cancel button's place so it can replace it once installing
         ' ends.
         EndInst.Location = ClInst.Location
@@ -17,7 +17,7 @@ Public Class ms3setupForm
         s = 0
         ' Selected items are packed onto Label1, Label2, … in order, skipping unselected slots;
         ' e.g. slots 0 and 2 selected fill Label1 and Label2.
-        For i = 0 To 4
+        For i = 0 To NmInItm - 1
             If iItm.bln(i) = True Then
                 s = s + 1
                 With Label(s)
