@@ -1,7 +1,5 @@
 Option Explicit On
 
-Imports sf_prpgrp.sf_prpgrp_mdl
-
 Module sf_prpgrp_mdl
 
 	''' <summary>
