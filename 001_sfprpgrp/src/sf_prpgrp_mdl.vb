@@ -1056,9 +1056,9 @@ Module sf_prpgrp_mdl
 		Dim jtxt As Integer
 		Dim iscl As Integer
 		Dim jscl As Integer
-		Dim iject As Integer
-		Dim iangle As Integer
-		Dim iwich As Integer
+		Dim nxspn As Integer
+		Dim nyspn As Integer
+		Dim nzspn As Integer
 		Dim idsc As Integer
 		Dim sptn As String
 		Dim xtmp As Single, ytmp As Single, yptn As Single
@@ -1210,10 +1210,10 @@ Module sf_prpgrp_mdl
 			xwscl = Math.Log10(dxscl) - Math.Log10(xscl)
 			If xwscl <= (8.0 + 0.00001) Then
 				dxspn = 1.0
-				iject = Int(xwscl + 0.0001)
+				nxspn = Int(xwscl + 0.0001)
 			Else
 				dxspn = 2.0
-				iject = Int(xwscl / 2 + 0.0001)
+				nxspn = Int(xwscl / 2 + 0.0001)
 			End If
 
 			If igg0_axsflg = 1 Then
@@ -1223,28 +1223,28 @@ Module sf_prpgrp_mdl
 				If (dygam - 1.0) <= 1.0E-5 Then
 					dyang = 1.0
 					dyspn = 0.2
-					iangle = 5
+					nyspn = 5
 				Else
 					dwspn = dyspn
 					' grp_sclcal rewrites its first argument to the rounded axis top, so the copy
 					' dyang is passed, and that rounded top then sets ywscl.
-					grp_sclcal(dyang, dwspn, iangle)
+					grp_sclcal(dyang, dwspn, nyspn)
 					dyspn = dwspn
 				End If
 			Else
 				dwspn = dyspn
-				grp_spncal(gg0_max, gg0_min, dwspn, iangle)
+				grp_spncal(gg0_max, gg0_min, dwspn, nyspn)
 				dyspn = dwspn
 			End If
 
 			If ih_axsflg = 1 Then
 				dxang = ddtmp
 				dwspn = dzspn
-				grp_sclcal(dxang, dwspn, iwich)
+				grp_sclcal(dxang, dwspn, nzspn)
 				dzspn = dwspn
 			Else
 				dwspn = dzspn
-				grp_spncal(h_max, h_min, dwspn, iwich)
+				grp_spncal(h_max, h_min, dwspn, nzspn)
 				dzspn = dwspn
 			End If
 
@@ -1266,7 +1266,7 @@ Module sf_prpgrp_mdl
 
 			'----- X 軸グリッド線表示 -----
 
-			For i = 1 To iject - 1
+			For i = 1 To nxspn - 1
 
 				xtmp = CSng(iscl + xwscl * dxspn * i)
 				yptn = CSng(e.ClipRectangle.Size.Height * 0.05)
@@ -1296,7 +1296,7 @@ Module sf_prpgrp_mdl
 			ytmp = CInt(e.ClipRectangle.Size.Height * 0.87)
 			g.DrawString(sptn, ip, Brushes.Black, xtmp, ytmp)
 
-			For i = 1 To iject
+			For i = 1 To nxspn
 
 				jtxt = jcw
 				Call grp_sclnum(10 ^ (Math.Log10(xscl) + dxspn * i), idsc, sptn, jtxt)
@@ -1309,7 +1309,7 @@ Module sf_prpgrp_mdl
 
 			'----- Y 軸（左）グリッド線表示 -----
 
-			For i = 1 To iangle - 1
+			For i = 1 To nyspn - 1
 
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.12)
 				ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
@@ -1322,7 +1322,7 @@ Module sf_prpgrp_mdl
 
 			'----- Y 軸（右）グリッド線表示 -----
 
-			For i = 1 To iwich - 1
+			For i = 1 To nzspn - 1
 
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.84)
 				ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
@@ -1351,17 +1351,17 @@ Module sf_prpgrp_mdl
 			ytmp = CInt(jscl + e.ClipRectangle.Size.Height * 0.8 - ip.Height / 2)
 			g.DrawString(sptn, ip, Brushes.Black, xtmp, ytmp)
 
-			For i = 1 To iangle
+			For i = 1 To nyspn
 
 				If igg0_axsflg = 1 Then
 					Call grp_sclnum(dyspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
-				ElseIf i < iangle Then
+				ElseIf i < nyspn Then
 					Call grp_sclnum(gg0_min + dyspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
 				Else
 					' In manual mode the top label shows gg0_max itself rather than gg0_min +
-					' dyspn * iangle, which could differ by rounding.
+					' dyspn * nyspn, which could differ by rounding.
 					Call grp_sclnum(gg0_max, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * (gg0_max - gg0_min))
 				End If
@@ -1386,12 +1386,12 @@ Module sf_prpgrp_mdl
 			ytmp = CInt(jscl + e.ClipRectangle.Size.Height * 0.8 - ip.Height / 2)
 			g.DrawString(sptn, ip, Brushes.Black, xtmp, ytmp)
 
-			For i = 1 To iwich
+			For i = 1 To nzspn
 
 				If ih_axsflg = 1 Then
 					Call grp_sclnum(dzspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
-				ElseIf i < iwich Then
+				ElseIf i < nzspn Then
 					Call grp_sclnum(h_min + dzspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
 				Else
