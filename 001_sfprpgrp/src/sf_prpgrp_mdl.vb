@@ -1065,9 +1065,9 @@ Module sf_prpgrp_mdl
 		Dim xang As Single, yang As Single
 		Dim bw As Double, cw As Double
 		Dim dxscl As Double
-		Dim dygam As Double
-		Dim dyang As Double
-		Dim dxang As Double
+		Dim dgmax As Double
+		Dim dymax As Double
+		Dim dzmax As Double
 		Dim dwspn As Double
 		Dim dzspn As Single
 		Dim dxspn As Single
@@ -1188,7 +1188,7 @@ Module sf_prpgrp_mdl
 
 			dxscl = 0.0
 			xscl = 1.0E+10
-			dygam = 0.0
+			dgmax = 0.0
 			ddtmp = 0.0
 			For iplt As Integer = 0 To nintpl - 1
 				If Math.Abs(gsitpl(iplt)) > dxscl Then
@@ -1197,8 +1197,8 @@ Module sf_prpgrp_mdl
 				If Math.Abs(gsitpl(iplt)) < xscl Then
 					xscl = Math.Abs(gsitpl(iplt))
 				End If
-				If ggitpl(iplt) > 0.0 And ggitpl(iplt) > dygam Then
-					dygam = Math.Abs(ggitpl(iplt))
+				If ggitpl(iplt) > 0.0 And ggitpl(iplt) > dgmax Then
+					dgmax = Math.Abs(ggitpl(iplt))
 				End If
 				If Math.Abs(gditpl(iplt)) > ddtmp Then
 					ddtmp = Math.Abs(gditpl(iplt))
@@ -1217,18 +1217,18 @@ Module sf_prpgrp_mdl
 			End If
 
 			If igg0_axsflg = 1 Then
-				dyang = dygam
+				dymax = dgmax
 				' A largest G/G0 at or below 1 gets a fixed top of 1 and step of 0.2 with five
 				' divisions instead of grp_sclcal.
-				If (dygam - 1.0) <= 1.0E-5 Then
-					dyang = 1.0
+				If (dgmax - 1.0) <= 1.0E-5 Then
+					dymax = 1.0
 					dyspn = 0.2
 					nyspn = 5
 				Else
 					dwspn = dyspn
 					' grp_sclcal rewrites its first argument to the rounded axis top, so the copy
-					' dyang is passed, and that rounded top then sets ywscl.
-					grp_sclcal(dyang, dwspn, nyspn)
+					' dymax is passed, and that rounded top then sets ywscl.
+					grp_sclcal(dymax, dwspn, nyspn)
 					dyspn = dwspn
 				End If
 			Else
@@ -1238,9 +1238,9 @@ Module sf_prpgrp_mdl
 			End If
 
 			If ih_axsflg = 1 Then
-				dxang = ddtmp
+				dzmax = ddtmp
 				dwspn = dzspn
-				grp_sclcal(dxang, dwspn, nzspn)
+				grp_sclcal(dzmax, dwspn, nzspn)
 				dzspn = dwspn
 			Else
 				dwspn = dzspn
@@ -1253,13 +1253,13 @@ Module sf_prpgrp_mdl
 			' strains give a zero span and an infinite scale.
 			xwscl = e.ClipRectangle.Size.Width * 0.76 / xwscl
 			If igg0_axsflg = 1 Then
-				ywscl = e.ClipRectangle.Size.Height * 0.8 / dyang
+				ywscl = e.ClipRectangle.Size.Height * 0.8 / dymax
 			Else
 				ywscl = e.ClipRectangle.Size.Height * 0.8 / (gg0_max - gg0_min)
 			End If
 
 			If ih_axsflg = 1 Then
-				zwscl = e.ClipRectangle.Size.Height * 0.8 / dxang
+				zwscl = e.ClipRectangle.Size.Height * 0.8 / dzmax
 			Else
 				zwscl = e.ClipRectangle.Size.Height * 0.8 / (h_max - h_min)
 			End If
