@@ -1050,7 +1050,7 @@ Module sf_prpgrp_mdl
 	Public Sub ipl_graph(ByVal e As System.Windows.Forms.PaintEventArgs, _
 												ByRef irtn As Integer)
 		Dim ip As System.Drawing.Font
-		Dim i As Integer, j As Integer, jw As Integer, ifrm As Integer, iize As Integer
+		Dim i As Integer, j As Integer, jw As Integer, iycen As Integer, ixcen As Integer
 		Dim jc As Integer
 		Dim jcw As Integer
 		Dim jtxt As Integer
@@ -1124,13 +1124,13 @@ Module sf_prpgrp_mdl
 			End If
 
 			'----- PictureBox領域 X 方向中心位置 -----
-			iize = CInt(e.ClipRectangle.Size.Width * 0.5)
+			ixcen = CInt(e.ClipRectangle.Size.Width * 0.5)
 			'----- PictureBox領域 Y 方向中心位置 -----
-			ifrm = CInt(e.ClipRectangle.Size.Height * 0.45)
+			iycen = CInt(e.ClipRectangle.Size.Height * 0.45)
 
 			'----- X 軸ラベル表示 -----
 
-			i = CInt(iize - gf12.Size / 2)
+			i = CInt(ixcen - gf12.Size / 2)
 			j = CInt(e.ClipRectangle.Size.Height * 0.92)
 			g.DrawString("γ(%)", gf12, Brushes.Black, i, j)
 
@@ -1142,7 +1142,7 @@ Module sf_prpgrp_mdl
 			If xtmp < (gf12.Size * 1.5) Then
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.01)
 			End If
-			ytmp = ifrm + jc / 2
+			ytmp = iycen + jc / 2
 			' Translate, then rotate by 270 degrees so the label reads bottom to top at (xtmp,
 			' ytmp); ResetTransform must follow before anything else is drawn.
 			g.TranslateTransform(xtmp, ytmp)
@@ -1159,7 +1159,7 @@ Module sf_prpgrp_mdl
 			If xtmp > (e.ClipRectangle.Size.Width - gf12.Height) Then
 				xtmp = CSng(e.ClipRectangle.Size.Width - gf12.Size * 1.8)
 			End If
-			ytmp = ifrm + jc / 2
+			ytmp = iycen + jc / 2
 			g.TranslateTransform(xtmp, ytmp)
 			g.RotateTransform(270)
 			g.DrawString(sptn, gf12, Brushes.Black, 0, 0)
@@ -1169,8 +1169,8 @@ Module sf_prpgrp_mdl
 
 			'----- Step 1 : グラフ領域 左上座標 -----
 
-			iscl = CInt(iize - e.ClipRectangle.Size.Width * 0.76 / 2)
-			jscl = CInt(ifrm - e.ClipRectangle.Size.Height * 0.8 / 2)
+			iscl = CInt(ixcen - e.ClipRectangle.Size.Width * 0.76 / 2)
+			jscl = CInt(iycen - e.ClipRectangle.Size.Height * 0.8 / 2)
 
 			'----- Step 2 : グラフ領域 幅 枠内座標 -----
 
@@ -1424,7 +1424,7 @@ Module sf_prpgrp_mdl
 			For i = 1 To nintpl - 1
 
 				' The left edge at 0.12 of the width and the bottom at 0.85 of the height repeat
-				' the frame from iize, ifrm, jw and jc (0.5 - 0.38 and 0.45 + 0.40); a layout
+				' the frame from ixcen, iycen, jw and jc (0.5 - 0.38 and 0.45 + 0.40); a layout
 				' change must also be made here and in the marker code.
 				xtmp = CSng((Math.Log10(gsitpl(i - 1)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
 				ytmp = CSng(-ggitpl(i - 1) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
