@@ -1062,7 +1062,7 @@ Module sf_prpgrp_mdl
 		Dim idsc As Integer
 		Dim sptn As String
 		Dim xtmp As Single, ytmp As Single, yptn As Single
-		Dim xang As Single, yang As Single
+		Dim xend As Single, yend As Single
 		Dim bw As Double, cw As Double
 		Dim dxscl As Double
 		Dim dgmax As Double
@@ -1270,10 +1270,10 @@ Module sf_prpgrp_mdl
 
 				xtmp = CSng(iscl + xwscl * dxspn * i)
 				yptn = CSng(e.ClipRectangle.Size.Height * 0.05)
-				xang = xtmp
-				yang = CSng(e.ClipRectangle.Size.Height * 0.85)
+				xend = xtmp
+				yend = CSng(e.ClipRectangle.Size.Height * 0.85)
 
-				g.DrawLine(Pens.Gray, xtmp, yptn, xang, yang)
+				g.DrawLine(Pens.Gray, xtmp, yptn, xend, yend)
 
 			Next i
 
@@ -1313,10 +1313,10 @@ Module sf_prpgrp_mdl
 
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.12)
 				ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
-				xang = CSng(e.ClipRectangle.Size.Width * 0.16)
-				yang = ytmp
+				xend = CSng(e.ClipRectangle.Size.Width * 0.16)
+				yend = ytmp
 
-				g.DrawLine(Pens.Gray, xtmp, ytmp, xang, yang)
+				g.DrawLine(Pens.Gray, xtmp, ytmp, xend, yend)
 
 			Next i
 
@@ -1326,10 +1326,10 @@ Module sf_prpgrp_mdl
 
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.84)
 				ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
-				xang = CSng(e.ClipRectangle.Size.Width * 0.88)
-				yang = ytmp
+				xend = CSng(e.ClipRectangle.Size.Width * 0.88)
+				yend = ytmp
 
-				g.DrawLine(Pens.Gray, xtmp, ytmp, xang, yang)
+				g.DrawLine(Pens.Gray, xtmp, ytmp, xend, yend)
 
 			Next i
 
@@ -1428,21 +1428,21 @@ Module sf_prpgrp_mdl
 				' change must also be made here and in the marker code.
 				xtmp = CSng((Math.Log10(gsitpl(i - 1)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
 				ytmp = CSng(-ggitpl(i - 1) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
-				xang = CSng((Math.Log10(gsitpl(i)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
-				yang = CSng(-ggitpl(i) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
+				xend = CSng((Math.Log10(gsitpl(i)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
+				yend = CSng(-ggitpl(i) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
 				' A segment is red when either end has a nonzero status from the interpolation
 				' program; otherwise G/G0 is blue and damping green.
 				If igstat(i - 1) <> 0 Or igstat(i) <> 0 Then
-					g.DrawLine(brgb(0), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(0), xtmp, ytmp, xend, yend)
 				Else
-					g.DrawLine(brgb(1), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(1), xtmp, ytmp, xend, yend)
 				End If
 				ytmp = CSng(-gditpl(i - 1) * zwscl + e.ClipRectangle.Size.Height * 0.85 + cw)
-				yang = CSng(-gditpl(i) * zwscl + e.ClipRectangle.Size.Height * 0.85 + cw)
+				yend = CSng(-gditpl(i) * zwscl + e.ClipRectangle.Size.Height * 0.85 + cw)
 				If igstat(i - 1) <> 0 Or igstat(i) <> 0 Then
-					g.DrawLine(brgb(0), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(0), xtmp, ytmp, xend, yend)
 				Else
-					g.DrawLine(brgb(2), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(2), xtmp, ytmp, xend, yend)
 				End If
 			Next
 
