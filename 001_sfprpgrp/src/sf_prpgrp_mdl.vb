@@ -1,7 +1,5 @@
 Option Explicit On
 
-Imports sf_prpgrp.sf_prpgrp_mdl
-
 Module sf_prpgrp_mdl
 
 	''' <summary>
@@ -1052,24 +1050,24 @@ Module sf_prpgrp_mdl
 	Public Sub ipl_graph(ByVal e As System.Windows.Forms.PaintEventArgs, _
 												ByRef irtn As Integer)
 		Dim ip As System.Drawing.Font
-		Dim i As Integer, j As Integer, jw As Integer, ifrm As Integer, iize As Integer
+		Dim i As Integer, j As Integer, jw As Integer, iycen As Integer, ixcen As Integer
 		Dim jc As Integer
 		Dim jcw As Integer
 		Dim jtxt As Integer
 		Dim iscl As Integer
 		Dim jscl As Integer
-		Dim iject As Integer
-		Dim iangle As Integer
-		Dim iwich As Integer
+		Dim nxspn As Integer
+		Dim nyspn As Integer
+		Dim nzspn As Integer
 		Dim idsc As Integer
 		Dim sptn As String
 		Dim xtmp As Single, ytmp As Single, yptn As Single
-		Dim xang As Single, yang As Single
+		Dim xend As Single, yend As Single
 		Dim bw As Double, cw As Double
 		Dim dxscl As Double
-		Dim dygam As Double
-		Dim dyang As Double
-		Dim dxang As Double
+		Dim dgmax As Double
+		Dim dymax As Double
+		Dim dzmax As Double
 		Dim dwspn As Double
 		Dim dzspn As Single
 		Dim dxspn As Single
@@ -1126,13 +1124,13 @@ Module sf_prpgrp_mdl
 			End If
 
 			'----- PictureBox領域 X 方向中心位置 -----
-			iize = CInt(e.ClipRectangle.Size.Width * 0.5)
+			ixcen = CInt(e.ClipRectangle.Size.Width * 0.5)
 			'----- PictureBox領域 Y 方向中心位置 -----
-			ifrm = CInt(e.ClipRectangle.Size.Height * 0.45)
+			iycen = CInt(e.ClipRectangle.Size.Height * 0.45)
 
 			'----- X 軸ラベル表示 -----
 
-			i = CInt(iize - gf12.Size / 2)
+			i = CInt(ixcen - gf12.Size / 2)
 			j = CInt(e.ClipRectangle.Size.Height * 0.92)
 			g.DrawString("γ(%)", gf12, Brushes.Black, i, j)
 
@@ -1144,7 +1142,7 @@ Module sf_prpgrp_mdl
 			If xtmp < (gf12.Size * 1.5) Then
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.01)
 			End If
-			ytmp = ifrm + jc / 2
+			ytmp = iycen + jc / 2
 			' Translate, then rotate by 270 degrees so the label reads bottom to top at (xtmp,
 			' ytmp); ResetTransform must follow before anything else is drawn.
 			g.TranslateTransform(xtmp, ytmp)
@@ -1161,7 +1159,7 @@ Module sf_prpgrp_mdl
 			If xtmp > (e.ClipRectangle.Size.Width - gf12.Height) Then
 				xtmp = CSng(e.ClipRectangle.Size.Width - gf12.Size * 1.8)
 			End If
-			ytmp = ifrm + jc / 2
+			ytmp = iycen + jc / 2
 			g.TranslateTransform(xtmp, ytmp)
 			g.RotateTransform(270)
 			g.DrawString(sptn, gf12, Brushes.Black, 0, 0)
@@ -1171,8 +1169,8 @@ Module sf_prpgrp_mdl
 
 			'----- Step 1 : グラフ領域 左上座標 -----
 
-			iscl = CInt(iize - e.ClipRectangle.Size.Width * 0.76 / 2)
-			jscl = CInt(ifrm - e.ClipRectangle.Size.Height * 0.8 / 2)
+			iscl = CInt(ixcen - e.ClipRectangle.Size.Width * 0.76 / 2)
+			jscl = CInt(iycen - e.ClipRectangle.Size.Height * 0.8 / 2)
 
 			'----- Step 2 : グラフ領域 幅 枠内座標 -----
 
@@ -1190,7 +1188,7 @@ Module sf_prpgrp_mdl
 
 			dxscl = 0.0
 			xscl = 1.0E+10
-			dygam = 0.0
+			dgmax = 0.0
 			ddtmp = 0.0
 			For iplt As Integer = 0 To nintpl - 1
 				If Math.Abs(gsitpl(iplt)) > dxscl Then
@@ -1199,8 +1197,8 @@ Module sf_prpgrp_mdl
 				If Math.Abs(gsitpl(iplt)) < xscl Then
 					xscl = Math.Abs(gsitpl(iplt))
 				End If
-				If ggitpl(iplt) > 0.0 And ggitpl(iplt) > dygam Then
-					dygam = Math.Abs(ggitpl(iplt))
+				If ggitpl(iplt) > 0.0 And ggitpl(iplt) > dgmax Then
+					dgmax = Math.Abs(ggitpl(iplt))
 				End If
 				If Math.Abs(gditpl(iplt)) > ddtmp Then
 					ddtmp = Math.Abs(gditpl(iplt))
@@ -1212,41 +1210,41 @@ Module sf_prpgrp_mdl
 			xwscl = Math.Log10(dxscl) - Math.Log10(xscl)
 			If xwscl <= (8.0 + 0.00001) Then
 				dxspn = 1.0
-				iject = Int(xwscl + 0.0001)
+				nxspn = Int(xwscl + 0.0001)
 			Else
 				dxspn = 2.0
-				iject = Int(xwscl / 2 + 0.0001)
+				nxspn = Int(xwscl / 2 + 0.0001)
 			End If
 
 			If igg0_axsflg = 1 Then
-				dyang = dygam
+				dymax = dgmax
 				' A largest G/G0 at or below 1 gets a fixed top of 1 and step of 0.2 with five
 				' divisions instead of grp_sclcal.
-				If (dygam - 1.0) <= 1.0E-5 Then
-					dyang = 1.0
+				If (dgmax - 1.0) <= 1.0E-5 Then
+					dymax = 1.0
 					dyspn = 0.2
-					iangle = 5
+					nyspn = 5
 				Else
 					dwspn = dyspn
 					' grp_sclcal rewrites its first argument to the rounded axis top, so the copy
-					' dyang is passed, and that rounded top then sets ywscl.
-					grp_sclcal(dyang, dwspn, iangle)
+					' dymax is passed, and that rounded top then sets ywscl.
+					grp_sclcal(dymax, dwspn, nyspn)
 					dyspn = dwspn
 				End If
 			Else
 				dwspn = dyspn
-				grp_spncal(gg0_max, gg0_min, dwspn, iangle)
+				grp_spncal(gg0_max, gg0_min, dwspn, nyspn)
 				dyspn = dwspn
 			End If
 
 			If ih_axsflg = 1 Then
-				dxang = ddtmp
+				dzmax = ddtmp
 				dwspn = dzspn
-				grp_sclcal(dxang, dwspn, iwich)
+				grp_sclcal(dzmax, dwspn, nzspn)
 				dzspn = dwspn
 			Else
 				dwspn = dzspn
-				grp_spncal(h_max, h_min, dwspn, iwich)
+				grp_spncal(h_max, h_min, dwspn, nzspn)
 				dzspn = dwspn
 			End If
 
@@ -1255,27 +1253,27 @@ Module sf_prpgrp_mdl
 			' strains give a zero span and an infinite scale.
 			xwscl = e.ClipRectangle.Size.Width * 0.76 / xwscl
 			If igg0_axsflg = 1 Then
-				ywscl = e.ClipRectangle.Size.Height * 0.8 / dyang
+				ywscl = e.ClipRectangle.Size.Height * 0.8 / dymax
 			Else
 				ywscl = e.ClipRectangle.Size.Height * 0.8 / (gg0_max - gg0_min)
 			End If
 
 			If ih_axsflg = 1 Then
-				zwscl = e.ClipRectangle.Size.Height * 0.8 / dxang
+				zwscl = e.ClipRectangle.Size.Height * 0.8 / dzmax
 			Else
 				zwscl = e.ClipRectangle.Size.Height * 0.8 / (h_max - h_min)
 			End If
 
 			'----- X 軸グリッド線表示 -----
 
-			For i = 1 To iject - 1
+			For i = 1 To nxspn - 1
 
 				xtmp = CSng(iscl + xwscl * dxspn * i)
 				yptn = CSng(e.ClipRectangle.Size.Height * 0.05)
-				xang = xtmp
-				yang = CSng(e.ClipRectangle.Size.Height * 0.85)
+				xend = xtmp
+				yend = CSng(e.ClipRectangle.Size.Height * 0.85)
 
-				g.DrawLine(Pens.Gray, xtmp, yptn, xang, yang)
+				g.DrawLine(Pens.Gray, xtmp, yptn, xend, yend)
 
 			Next i
 
@@ -1298,7 +1296,7 @@ Module sf_prpgrp_mdl
 			ytmp = CInt(e.ClipRectangle.Size.Height * 0.87)
 			g.DrawString(sptn, ip, Brushes.Black, xtmp, ytmp)
 
-			For i = 1 To iject
+			For i = 1 To nxspn
 
 				jtxt = jcw
 				Call grp_sclnum(10 ^ (Math.Log10(xscl) + dxspn * i), idsc, sptn, jtxt)
@@ -1311,27 +1309,27 @@ Module sf_prpgrp_mdl
 
 			'----- Y 軸（左）グリッド線表示 -----
 
-			For i = 1 To iangle - 1
+			For i = 1 To nyspn - 1
 
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.12)
 				ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
-				xang = CSng(e.ClipRectangle.Size.Width * 0.16)
-				yang = ytmp
+				xend = CSng(e.ClipRectangle.Size.Width * 0.16)
+				yend = ytmp
 
-				g.DrawLine(Pens.Gray, xtmp, ytmp, xang, yang)
+				g.DrawLine(Pens.Gray, xtmp, ytmp, xend, yend)
 
 			Next i
 
 			'----- Y 軸（右）グリッド線表示 -----
 
-			For i = 1 To iwich - 1
+			For i = 1 To nzspn - 1
 
 				xtmp = CSng(e.ClipRectangle.Size.Width * 0.84)
 				ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
-				xang = CSng(e.ClipRectangle.Size.Width * 0.88)
-				yang = ytmp
+				xend = CSng(e.ClipRectangle.Size.Width * 0.88)
+				yend = ytmp
 
-				g.DrawLine(Pens.Gray, xtmp, ytmp, xang, yang)
+				g.DrawLine(Pens.Gray, xtmp, ytmp, xend, yend)
 
 			Next i
 
@@ -1353,17 +1351,17 @@ Module sf_prpgrp_mdl
 			ytmp = CInt(jscl + e.ClipRectangle.Size.Height * 0.8 - ip.Height / 2)
 			g.DrawString(sptn, ip, Brushes.Black, xtmp, ytmp)
 
-			For i = 1 To iangle
+			For i = 1 To nyspn
 
 				If igg0_axsflg = 1 Then
 					Call grp_sclnum(dyspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
-				ElseIf i < iangle Then
+				ElseIf i < nyspn Then
 					Call grp_sclnum(gg0_min + dyspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * dyspn * i)
 				Else
 					' In manual mode the top label shows gg0_max itself rather than gg0_min +
-					' dyspn * iangle, which could differ by rounding.
+					' dyspn * nyspn, which could differ by rounding.
 					Call grp_sclnum(gg0_max, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - ywscl * (gg0_max - gg0_min))
 				End If
@@ -1388,12 +1386,12 @@ Module sf_prpgrp_mdl
 			ytmp = CInt(jscl + e.ClipRectangle.Size.Height * 0.8 - ip.Height / 2)
 			g.DrawString(sptn, ip, Brushes.Black, xtmp, ytmp)
 
-			For i = 1 To iwich
+			For i = 1 To nzspn
 
 				If ih_axsflg = 1 Then
 					Call grp_sclnum(dzspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
-				ElseIf i < iwich Then
+				ElseIf i < nzspn Then
 					Call grp_sclnum(h_min + dzspn * i, idsc, sptn, jtxt)
 					ytmp = CSng(jscl + e.ClipRectangle.Size.Height * 0.8 - zwscl * dzspn * i)
 				Else
@@ -1426,25 +1424,25 @@ Module sf_prpgrp_mdl
 			For i = 1 To nintpl - 1
 
 				' The left edge at 0.12 of the width and the bottom at 0.85 of the height repeat
-				' the frame from iize, ifrm, jw and jc (0.5 - 0.38 and 0.45 + 0.40); a layout
+				' the frame from ixcen, iycen, jw and jc (0.5 - 0.38 and 0.45 + 0.40); a layout
 				' change must also be made here and in the marker code.
 				xtmp = CSng((Math.Log10(gsitpl(i - 1)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
 				ytmp = CSng(-ggitpl(i - 1) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
-				xang = CSng((Math.Log10(gsitpl(i)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
-				yang = CSng(-ggitpl(i) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
+				xend = CSng((Math.Log10(gsitpl(i)) - Math.Log10(xscl)) * xwscl + e.ClipRectangle.Size.Width * 0.12)
+				yend = CSng(-ggitpl(i) * ywscl + e.ClipRectangle.Size.Height * 0.85 + bw)
 				' A segment is red when either end has a nonzero status from the interpolation
 				' program; otherwise G/G0 is blue and damping green.
 				If igstat(i - 1) <> 0 Or igstat(i) <> 0 Then
-					g.DrawLine(brgb(0), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(0), xtmp, ytmp, xend, yend)
 				Else
-					g.DrawLine(brgb(1), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(1), xtmp, ytmp, xend, yend)
 				End If
 				ytmp = CSng(-gditpl(i - 1) * zwscl + e.ClipRectangle.Size.Height * 0.85 + cw)
-				yang = CSng(-gditpl(i) * zwscl + e.ClipRectangle.Size.Height * 0.85 + cw)
+				yend = CSng(-gditpl(i) * zwscl + e.ClipRectangle.Size.Height * 0.85 + cw)
 				If igstat(i - 1) <> 0 Or igstat(i) <> 0 Then
-					g.DrawLine(brgb(0), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(0), xtmp, ytmp, xend, yend)
 				Else
-					g.DrawLine(brgb(2), xtmp, ytmp, xang, yang)
+					g.DrawLine(brgb(2), xtmp, ytmp, xend, yend)
 				End If
 			Next
 
