@@ -813,7 +813,7 @@ Module Mdl_Shake_draw
             For ipnt = 0 To nsttl - 1
                 strsclx = sttl(iwflist(ipnt))
                 symsiz = Myimg.MeasureString(strsclx, Myobj.Font, 1000)
-                xt = ix + heightfont * (CSng(ipnt) + 0.5) - symsiz.Width / 2
+                xt = ix + heightfont * (ipnt + 0.5) - symsiz.Width / 2
                 yt = zhgt * 0.05
                 Myimg.DrawString(strsclx, Myobj.Font, Brushes.Black, xt, yt)
             Next
@@ -823,12 +823,12 @@ Module Mdl_Shake_draw
                 ' the plots below; this legend matches those colours.
                 If iwflist(ipnt) = 5 Or iwflist(ipnt) = 6 Then
                     symsiz2 = Myimg.MeasureString(sttlcap(0), Myobj.Font, 1000)
-                    xp = ix + heightfont * (CSng(ipnt) + 0.1) : yp = zhgt * 0.05 + symsiz.Height * 1.5
-                    xrng1 = ix + heightfont * (CSng(ipnt) + 0.48) : ytmp = yp
+                    xp = ix + heightfont * (ipnt + 0.1) : yp = zhgt * 0.05 + symsiz.Height * 1.5
+                    xrng1 = ix + heightfont * (ipnt + 0.48) : ytmp = yp
                     Myimg.DrawLine(Pens.Green, xp, yp, xrng1, ytmp)
                     yp = zhgt * 0.05 + symsiz.Height * 2.5 : ytmp = yp
                     Myimg.DrawLine(Pens.Blue, xp, yp, xrng1, ytmp)
-                    xt = ix + heightfont * (CSng(ipnt) + 0.5)
+                    xt = ix + heightfont * (ipnt + 0.5)
                     yt = zhgt * 0.05 + Myobj.Font.Height + (Myobj.Font.Height - Myobj.Font.Size)
                     Myimg.DrawString(sttlcap(0), Myobj.Font, Brushes.Black, xt, yt)
                     yt = zhgt * 0.05 + Myobj.Font.Height * 2 + (Myobj.Font.Height - Myobj.Font.Size)
@@ -856,7 +856,7 @@ Module Mdl_Shake_draw
                     sscl = sunt(ipnt + 1)
                 End If
                 symsiz2 = Myimg.MeasureString(Trim(sscl), Myobj.Font, 1000)
-                xt = ix + heightfont * (CSng(numset) + 0.5) - symsiz2.Width / 2.0
+                xt = ix + heightfont * (numset + 0.5) - symsiz2.Width / 2.0
                 yt = scrnymin - Myobj.Font.Height * 2 + (Myobj.Font.Height - Myobj.Font.Size)
                 Myimg.DrawString(sscl, Myobj.Font, Brushes.Black, xt, yt)
             Next
@@ -1211,7 +1211,7 @@ Module Mdl_Shake_draw
                     ' The first and last tick labels are pushed inside the panel so that they do
                     ' not overlap the neighbouring panel.
                     If numset2 = 0 Then
-                        If xsC < (ix + xstart + 1) Then xsC = ix + heightfont * CSng(numset) + 1
+                        If xsC < (ix + xstart + 1) Then xsC = ix + heightfont * numset + 1
                     ElseIf numset2 = numset1 Then
                         If xsC + symsiz.Width > ix + heightfont + xstart Then xsC = ix + xstart + heightfont - symsiz.Width
                     End If
