@@ -28,7 +28,7 @@ Module Mdl_Shake_draw
     ''' Indexed by stspos (1 center, 2 top, 3 bottom); index 0 gives the stress title with no
     ''' position suffix.
     ''' </summary>
-    Private ttlStsP As String() = New String() {String.Empty, "(center)", "  (top)", "(bottom)"}
+    Private ttlStsP As String() = New String() {String.Empty, ttlStsC, ttlStsT, ttlStsB}
     Private Const ttlStn As String = "STRAIN"
     Private Const ttlVs As String = "VS"
     Private Const ttlDmp As String = "DAMPING"
