@@ -602,7 +602,7 @@ Module Mdl_Shake_draw
         Dim ipnt, ipnt1, numset1, numset2, numset, numsetmax, ntyp As Integer
         Dim zmax, zhgt, scrnymin, scrnymax As Integer
         Dim heightfont, xstart, ymin, ym, scrn_spn As Double
-        Dim sclmin, scfct, sclmn As Double
+        Dim sclmax, scfct, sclmn As Double
         Dim xposi, yposi, xposi2, yposi2, xt, yt As Single
         Dim xp, yp, yp2, x_min1, x_max1, sclmin1 As Single
         Dim dptsclMIN As Single
@@ -1119,30 +1119,30 @@ Module Mdl_Shake_draw
                 Next
 
                 'データの最大値を求める
-                sclmin = 0
+                sclmax = 0
                 datmax1 = 0
                 If ipnt <= 2 Then
                     For iwf = 0 To ndpth - 1
-                        If Math.Abs(sdat(iwf)) > sclmin Then sclmin = Math.Abs(sdat(iwf))
+                        If Math.Abs(sdat(iwf)) > sclmax Then sclmax = Math.Abs(sdat(iwf))
                     Next iwf
                 ElseIf ipnt = 3 OrElse ipnt = 4 Then
                     For iwf = 0 To ndpth - 2
-                        If Math.Abs(sdat(iwf)) > sclmin Then sclmin = Math.Abs(sdat(iwf))
+                        If Math.Abs(sdat(iwf)) > sclmax Then sclmax = Math.Abs(sdat(iwf))
                     Next iwf
                 ElseIf ipnt >= 5 Then
                     For iwf = 0 To ndpth - 2
-                        If Math.Abs(snum(iwf, 0)) > sclmin Then sclmin = Math.Abs(snum(iwf, 0))
-                        If Math.Abs(snum(iwf, 1)) > sclmin Then sclmin = Math.Abs(snum(iwf, 1))
+                        If Math.Abs(snum(iwf, 0)) > sclmax Then sclmax = Math.Abs(snum(iwf, 0))
+                        If Math.Abs(snum(iwf, 1)) > sclmax Then sclmax = Math.Abs(snum(iwf, 1))
                         If Math.Abs(snum(iwf, 1)) > datmax1 Then datmax1 = Math.Abs(snum(iwf, 1))
                     Next iwf
                 End If
 
                 '*** フラグによる最大値を求める，選択された値から計算する時は手で入力された最大値を求める ***
                 Myobj.Font = New Font(fntstr, fntmin)
-                ' sclmin here holds the largest absolute value of the panel. datmax1 holds the
+                ' sclmax here holds the largest absolute value of the panel. datmax1 holds the
                 ' largest final value only, and for Vs and damping it is the value printed as MAX.
                 If isclflg(ipnt) = 1 Then 'InitialもFinalも同一横軸
-                    datsetmax = sclmin
+                    datsetmax = sclmax
                     If datsetmax < eps Then datsetmax = 0.9
                     Call grp_sclcal(datsetmax, denomi, numset1)
                     ' datset is pixels per unit. Values map to x = panel start + datset × (0.1 ×
@@ -1518,7 +1518,7 @@ Module Mdl_Shake_draw
                 ' Printed below the frame. For Vs and damping the maximum shown is that of the
                 ' final series.
                 If ipnt <= 4 Then
-                    Call dat_valset(sclmin, dsclnum, numstr)
+                    Call dat_valset(sclmax, dsclnum, numstr)
                 Else
                     Call dat_valset(datmax1, dsclnum, numstr)
                 End If
