@@ -597,11 +597,11 @@ Module Mdl_Shake_draw
                            ByRef sunt() As String, ByRef idtshw() As Integer, _
                            ByVal idptscl As Integer, ByVal dptpos() As Single, ByVal stspos As Int16, _
                            ByRef irtn As Integer)
-        Dim ix, iy0, nsclfnt, numcap As Integer
+        Dim ix, frmwidth, nsclfnt, numcap As Integer
         Dim jrun, iloop, jloop As Integer
         Dim ipnt, ipnt1, numset1, numset2, numset, numsetmax, ntyp As Integer
         Dim zmax, zhgt, scrnymin, scrnymax As Integer
-        Dim heightfont, xstart, ymin, ym, scrn_spn As Double
+        Dim pnlwidth, xstart, ymin, ym, scrn_spn As Double
         Dim sclmax, scfct, sclmn As Double
         Dim xposi, yposi, xposi2, yposi2, xt, yt As Single
         Dim xp, yp, yp2, x_min1, x_max1, sclmin1 As Single
@@ -702,7 +702,7 @@ Module Mdl_Shake_draw
             ' Layout: the frame starts at 10% of the width and is 88% wide. The depth labels and
             ' layer numbers sit in the left margin.
             ix = zmax * 0.1
-            iy0 = zmax * 0.88
+            frmwidth = zmax * 0.88
 
             ReDim sttl(6)
             sttl(0) = ttlAcc
@@ -714,7 +714,7 @@ Module Mdl_Shake_draw
             sttl(6) = ttlDmp
             '-----------------------------------------------------------------
             'Set the distance between vertical coordinate axis.
-            heightfont = zmax * 0.88 / nsttl
+            pnlwidth = zmax * 0.88 / nsttl
             numsetmax = 0
             For numset = 0 To nsttl - 1
                 ' Counted in Shift-JIS bytes, so a double-byte character counts as two when sizing
@@ -727,7 +727,7 @@ Module Mdl_Shake_draw
             Do
                 ' Grows the title font from 8 up to at most 11 while the longest title still fits
                 ' the panel by this estimate.
-                If (heightfont + (numsetmax * nsclfnt) * 0.8) / 2 < heightfont * 0.85 Then
+                If (pnlwidth + (numsetmax * nsclfnt) * 0.8) / 2 < pnlwidth * 0.85 Then
                     nsclfnt = nsclfnt + 1
                     If nsclfnt >= 11 Then Exit Do
                 Else
@@ -740,13 +740,13 @@ Module Mdl_Shake_draw
                 ' leaving room for the legend line beside it.
                 Myobj.Font = New Font("MS UI Gothic", nsclfnt)
                 symsiz2 = Myimg.MeasureString(sttlcap(0), Myobj.Font, 1000)
-                If symsiz2.Width <= heightfont * 0.85 / 2 Then Exit Do
+                If symsiz2.Width <= pnlwidth * 0.85 / 2 Then Exit Do
                 nsclfnt = nsclfnt - 1
                 If nsclfnt <= 8 Then Exit Do
             Loop
 
             '*** y軸の尺度の区間長と数の最小値の決定 ***
-            Call xscl_font_set(ndpth, idwf, acc, vel, rdsp, strs, strn, vs, damp, isclflg, sclval, heightfont, fntmin, numsetmax, irtn)
+            Call xscl_font_set(ndpth, idwf, acc, vel, rdsp, strs, strn, vs, damp, isclflg, sclval, pnlwidth, fntmin, numsetmax, irtn)
             If irtn <> 0 Then
                 Myimg.Clear(Color.White)  ' *** 全ての分布を消去する
                 strfmt.Dispose()
@@ -813,7 +813,7 @@ Module Mdl_Shake_draw
             For ipnt = 0 To nsttl - 1
                 strsclx = sttl(iwflist(ipnt))
                 symsiz = Myimg.MeasureString(strsclx, Myobj.Font, 1000)
-                xt = ix + heightfont * (ipnt + 0.5) - symsiz.Width / 2
+                xt = ix + pnlwidth * (ipnt + 0.5) - symsiz.Width / 2
                 yt = zhgt * 0.05
                 Myimg.DrawString(strsclx, Myobj.Font, Brushes.Black, xt, yt)
             Next
@@ -823,12 +823,12 @@ Module Mdl_Shake_draw
                 ' the plots below; this legend matches those colours.
                 If iwflist(ipnt) = 5 Or iwflist(ipnt) = 6 Then
                     symsiz2 = Myimg.MeasureString(sttlcap(0), Myobj.Font, 1000)
-                    xp = ix + heightfont * (ipnt + 0.1) : yp = zhgt * 0.05 + symsiz.Height * 1.5
-                    xrng1 = ix + heightfont * (ipnt + 0.48) : ytmp = yp
+                    xp = ix + pnlwidth * (ipnt + 0.1) : yp = zhgt * 0.05 + symsiz.Height * 1.5
+                    xrng1 = ix + pnlwidth * (ipnt + 0.48) : ytmp = yp
                     Myimg.DrawLine(Pens.Green, xp, yp, xrng1, ytmp)
                     yp = zhgt * 0.05 + symsiz.Height * 2.5 : ytmp = yp
                     Myimg.DrawLine(Pens.Blue, xp, yp, xrng1, ytmp)
-                    xt = ix + heightfont * (ipnt + 0.5)
+                    xt = ix + pnlwidth * (ipnt + 0.5)
                     yt = zhgt * 0.05 + Myobj.Font.Height + (Myobj.Font.Height - Myobj.Font.Size)
                     Myimg.DrawString(sttlcap(0), Myobj.Font, Brushes.Black, xt, yt)
                     yt = zhgt * 0.05 + Myobj.Font.Height * 2 + (Myobj.Font.Height - Myobj.Font.Size)
@@ -856,7 +856,7 @@ Module Mdl_Shake_draw
                     sscl = sunt(ipnt + 1)
                 End If
                 symsiz2 = Myimg.MeasureString(Trim(sscl), Myobj.Font, 1000)
-                xt = ix + heightfont * (numset + 0.5) - symsiz2.Width / 2.0
+                xt = ix + pnlwidth * (numset + 0.5) - symsiz2.Width / 2.0
                 yt = scrnymin - Myobj.Font.Height * 2 + (Myobj.Font.Height - Myobj.Font.Size)
                 Myimg.DrawString(sscl, Myobj.Font, Brushes.Black, xt, yt)
             Next
@@ -960,20 +960,20 @@ Module Mdl_Shake_draw
             Myimg.DrawString(sunt(0), Myobj.Font, Brushes.Black, xp, yp)
 
             '*** 点(xposi, yposi)座標の点を結ぶ線で枠組を書く ***
-            xposi = ix : yposi = scrnymin : xposi2 = ix + iy0 : yposi2 = scrnymin + scrnymax
+            xposi = ix : yposi = scrnymin : xposi2 = ix + frmwidth : yposi2 = scrnymin + scrnymax
             Myimg.DrawLine(Pens.Black, xposi, yposi, xposi2, yposi)
             Myimg.DrawLine(Pens.Black, xposi, yposi2, xposi2, yposi2)
 
             '*** 分布図の区切りの縦線を書く ***
             yp = zhgt * 0.05
             For ipnt = 0 To nsttl
-                xp = ix + heightfont * ipnt
+                xp = ix + pnlwidth * ipnt
                 yp2 = scrnymin + scrnymax
                 Myimg.DrawLine(Pens.Black, xp, yp, xp, yp2)
             Next ipnt
 
             '横の線を描く
-            xposi = ix : xposi2 = ix + iy0
+            xposi = ix : xposi2 = ix + frmwidth
 
             If idptscl = 0 Then
                 For ipnt = 0 To ndpth - 2
@@ -1083,7 +1083,7 @@ Module Mdl_Shake_draw
             ' characters plus about 7 for the "MAX.=" prefix.
             If numsetmax > 7 Then numsetmax = 7
             Do
-                If (heightfont * 0.1 + (7 + numsetmax) * nsclfnt * 0.8 < heightfont * 0.9) Then
+                If (pnlwidth * 0.1 + (7 + numsetmax) * nsclfnt * 0.8 < pnlwidth * 0.9) Then
                     nsclfnt = nsclfnt + 1
                     If nsclfnt >= 11 Then Exit Do
                 Else
@@ -1095,7 +1095,7 @@ Module Mdl_Shake_draw
             ReDim sdat(ndpth - 1), snum(ndpth - 2, 1)
             For numset = 0 To nsttl - 1
                 ipnt = iwflist(numset)
-                xstart = heightfont * numset
+                xstart = pnlwidth * numset
 
                 '*** 既存のプロット表示 ***
                 'idwf(ipnt) = 1 Then acc, 2 Then vel, 3 Then rdsp, 4 Then strs, 5 Then strn, 6 Then vs, 7 Then damp
@@ -1149,13 +1149,13 @@ Module Mdl_Shake_draw
                     ' datsetmax + value), so 0 (or the user minimum) sits 10% into the panel and
                     ' the axis end at 110%. For example, a 200 px panel with an axis of 300 puts 0
                     ' at 16.7 px and 300 at 183.3 px.
-                    datset = heightfont / (datsetmax * 1.2)
+                    datset = pnlwidth / (datsetmax * 1.2)
                 Else
                     datsetmax = sclval(ipnt, 1) - sclval(ipnt, 0)
                     scfct = sclval(ipnt, 1)
                     sclmn = sclval(ipnt, 0)
                     Call grp_spncal(scfct, sclmn, denomi, numset1)
-                    datset = heightfont / (datsetmax * 1.2)
+                    datset = pnlwidth / (datsetmax * 1.2)
                 End If
                 Call grp_scltyp(denomi, numset1, ntyp)
 
@@ -1173,7 +1173,7 @@ Module Mdl_Shake_draw
                 symsiz = Myimg.MeasureString(sclnum, Myobj.Font, 1000)
                 ' Minimum tick spacing is 1.5 × the label width minus 10% of the panel. For
                 ' example, a 40 px label in a 200 px panel needs 40 px between ticks.
-                rhel = (symsiz.Width * 1.5 - heightfont * 0.1) / symsiz.Width
+                rhel = (symsiz.Width * 1.5 - pnlwidth * 0.1) / symsiz.Width
                 Do
                     ' Removes spans until the labels fit, keeping at least one. denomi is
                     ' recomputed as the axis divided by the new count, so ticks need not remain
@@ -1188,7 +1188,7 @@ Module Mdl_Shake_draw
                 numstr = iwfcnt
 
                 '目盛の縦の破線を描く
-                Myimg.SetClip(New Rectangle(ix, scrnymin, iy0, scrnymax))
+                Myimg.SetClip(New Rectangle(ix, scrnymin, frmwidth, scrnymax))
                 For numset2 = 0 To numset1
                     xposi = (ix + xstart + datset * (datsetmax * 0.1 + denomi * numset2))
                     yposi = scrnymin
@@ -1211,9 +1211,9 @@ Module Mdl_Shake_draw
                     ' The first and last tick labels are pushed inside the panel so that they do
                     ' not overlap the neighbouring panel.
                     If numset2 = 0 Then
-                        If xsC < (ix + xstart + 1) Then xsC = ix + heightfont * numset + 1
+                        If xsC < (ix + xstart + 1) Then xsC = ix + pnlwidth * numset + 1
                     ElseIf numset2 = numset1 Then
-                        If xsC + symsiz.Width > ix + heightfont + xstart Then xsC = ix + xstart + heightfont - symsiz.Width
+                        If xsC + symsiz.Width > ix + pnlwidth + xstart Then xsC = ix + xstart + pnlwidth - symsiz.Width
                     End If
                     ysC = scrnymin - Myobj.Font.Size - 1
                     Myimg.DrawString(Trim(sclnum), Myobj.Font, Brushes.Black, xsC, ysC)
@@ -1239,7 +1239,7 @@ Module Mdl_Shake_draw
                     End If
                     dpthd = dptpos(0)
                 End If
-                Myimg.SetClip(New Rectangle(ix, scrnymin, iy0, scrnymax))
+                Myimg.SetClip(New Rectangle(ix, scrnymin, frmwidth, scrnymax))
 
                 ''*** データの作図 ***
                 For ipnt1 = iponit To maxspn - 1
@@ -1490,7 +1490,7 @@ Module Mdl_Shake_draw
                             ' Values are right-aligned to the panel's right edge. Node values sit
                             ' just above their row; layer values sit at the middle of the row or
                             ' grouped layer.
-                            xsC = ix + heightfont + xstart - symsiz.Width
+                            xsC = ix + pnlwidth + xstart - symsiz.Width
                             If ipnt <= 2 Then
                                 If ipnt1 = 0 Then
                                     ysC = ymin - Myobj.Font.Size - 1.0
@@ -1527,7 +1527,7 @@ Module Mdl_Shake_draw
                 ttllab = strcap & dsclnum
                 'Set the valuable printing font.
                 Myobj.Font = New Font(fntstr, nsclfnt)
-                xsC = ix + xstart + heightfont * 0.1
+                xsC = ix + xstart + pnlwidth * 0.1
                 ysC = scrnymin + scrnymax + Myobj.Font.Size
                 Myimg.DrawString(ttllab, Myobj.Font, Brushes.Black, xsC, ysC)
                 'Return to inch adjuster front value when below been changed.
