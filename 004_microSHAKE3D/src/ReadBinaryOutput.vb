@@ -61,7 +61,7 @@ Module ReadBinaryOutput
         Dim n As Integer = fs.Read(bytData, 0, bytData.Length)       ' LRECL OF OUTPUT FILE
         n = fs.Read(bytData, 0, bytData.Length)                  ' JOB DESCRIPTION
         If n = 0 Then Return Nothing
-        Return Encoding.ASCII.GetString(bytData, 0, 4)
+        Return Encoding.ASCII.GetString(bytData, 0, bLen4)
     End Function
 
     Private Function GetOutput(ByRef oData As DefinitionOutput.MS3Output, ByRef fs As FileStream, ByVal name As String) As Boolean
@@ -69,9 +69,9 @@ Module ReadBinaryOutput
         Select Case name
             ' Tags are 4 ASCII characters, so "MAT " keeps its trailing space. Any unknown tag is
             ' read with the WAVE layout.
-            Case "MAT "
+            Case U07NameMAT
                 Return GetOutputMAT(oData, fs)
-            Case "MAXR"
+            Case U07NameMAXR
                 Return GetOutputMAXR(oData, fs)
             Case Else ' "WAVE", "SPEC", "AMPL"
                 Return GetOutputWAVE_SPEC_AMPL(oData, fs, name)
@@ -251,7 +251,7 @@ Module ReadBinaryOutput
             n = fs.Read(bytData, 0, bytData.Length)     ' IBLK(3)
             ' Only SPEC has an X array before Y, and only AMPL has a Z array after it, each in its
             ' own marked record.
-            If name = "SPEC" Then
+            If name = U07NameSPEC Then
                 n = fs.Read(bytData, 0, bytData.Length)
                 ' X, Y and Z hold nsize Singles each, so nsize = 100 reads 400 bytes. Arrays get
                 ' nsize + 1 slots with index 0 unused, and nsize 0 reads nothing.
@@ -271,7 +271,7 @@ Module ReadBinaryOutput
                 wsa.y(i) = BitConverter.ToSingle(bytY, 4 * (i - 1))
             Next
             n = fs.Read(bytData, 0, bytData.Length)
-            If name = "AMPL" Then
+            If name = U07NameAMPL Then
                 n = fs.Read(bytData, 0, bytData.Length)
                 Dim bytZ(4 * wsa.nsize - 1) As Byte
                 n = fs.Read(bytZ, 0, bytZ.Length)           ' Z(III),   III=1,NSIZE
@@ -286,13 +286,13 @@ Module ReadBinaryOutput
             If n < bytData.Length Then Return False
             ' Sections with any other tag are read in full and then dropped.
             Select Case name
-                Case "WAVE"
+                Case U07NameWAVE
                     ReDim Preserve oData.wave(oData.wave.Length)
                     oData.wave(oData.wave.Length - 1) = wsa
-                Case "SPEC"
+                Case U07NameSPEC
                     ReDim Preserve oData.spec(oData.spec.Length)
                     oData.spec(oData.spec.Length - 1) = wsa
-                Case "AMPL"
+                Case U07NameAMPL
                     ReDim Preserve oData.ampl(oData.ampl.Length)
                     oData.ampl(oData.ampl.Length - 1) = wsa
             End Select
