@@ -183,16 +183,14 @@ Module DefinitionInputData
 
     ' 座標軸名称の取得
     Friend Function redim_op08_ip() As String()
-        Dim items() As String = {My.Resources.op08_ip_0, My.Resources.op08_ip_1, My.Resources.op08_ip_2}
-        Return items
+        Return {My.Resources.op08_ip_0, My.Resources.op08_ip_1, My.Resources.op08_ip_2}
     End Function
 
     ''' <summary>
     ''' This works the same way as redim_op08_ip, but feeds op08_ep_item.
     ''' </summary>
     Friend Function redim_op08_ep() As String()
-        Dim items() As String = {My.Resources.op08_ep_0, My.Resources.op08_ep_1, My.Resources.op08_ep_2}
-        Return items
+        Return {My.Resources.op08_ep_0, My.Resources.op08_ep_1, My.Resources.op08_ep_2}
     End Function
 
     ' microSHAKE3D用データ定義

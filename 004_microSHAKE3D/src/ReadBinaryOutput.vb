@@ -24,12 +24,10 @@ Module ReadBinaryOutput
             Dim outname As String = Nothing
             getOutFlag = False
             Do
-                Dim fs As FileStream
                 ' The loop alternates between reading a section tag and reading that section's
                 ' body.
                 If getOutFlag = False Then
-                    fs = fsBin
-                    outname = GetOutputName(fs)
+                    outname = GetOutputName(fsBin)
                     Select Case outname
                         Case Nothing
                             Exit Do     '  EOF
@@ -37,8 +35,7 @@ Module ReadBinaryOutput
                             getOutFlag = True
                     End Select
                 Else
-                    fs = fsBin
-                    Dim ret = GetOutput(outData, fs, outname)
+                    Dim ret = GetOutput(outData, fsBin, outname)
                     If ret = False Then
                         Exit Do                 ' ファイルの終わり
                     ElseIf ret = glret Then
