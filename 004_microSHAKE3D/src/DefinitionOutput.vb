@@ -765,7 +765,7 @@ Module DefinitionOutput
         ' Stays Nothing when no row matches, so an unknown code gives Nothing rather than an empty
         ' string or an exception. For example, "4" looked up in the u07Nc2WaveStrs table has no
         ' row.
-        Dim Result As Object = Nothing
+        Dim Result As String = Nothing
         ' UBound(array, 1) is the last row index, so a table of any length works, and row order
         ' does not change which label a code finds.
         For i As Integer = 0 To UBound(array, 1)
@@ -774,7 +774,7 @@ Module DefinitionOutput
                 Exit For
             End If
         Next
-        Return CStr(Result)
+        Return Result
     End Function
 
 End Module
