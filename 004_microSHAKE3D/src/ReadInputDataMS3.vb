@@ -2568,19 +2568,19 @@ L1:
 
         ' Check maxmimum values MAMAX
         Dim powerN As Double = Math.Log(CInt(inData.init.MAMAX), 2)
-        If 32 <= CInt(inData.init.MAMAX) And Math.Floor(powerN) - powerN <> 0 Then
+        If DefinitionInputData.MinMAMAX <= CInt(inData.init.MAMAX) And Math.Floor(powerN) - powerN <> 0 Then
             SetMsgWarningReadInputData(errMsgGetDataInitMAMAX2n)
             inData.init.MAMAX = DefinitionInputData.MaxMaNum.ToString
         End If
 
         ' Check minimum value of MAMAX
-        If CInt(inData.init.MAMAX) < 32 Or CInt(inData.init.MAMAX) < CInt(inData.op01.MA) Then
+        If CInt(inData.init.MAMAX) < DefinitionInputData.MinMAMAX Or CInt(inData.init.MAMAX) < CInt(inData.op01.MA) Then
             ' Minimum value is 32
             SetMsgWarningReadInputData(errMsgGetDataInitMAMAXmin)
             ' MAMAX becomes the larger of 32 and MA, and MA has not yet been limited by the
             ' option-1 check. Example: MA 50 with MAMAX 32 gives 50, which is not a power of two
             ' because that test ran before.
-            inData.init.MAMAX = Math.Max(32, CInt(inData.op01.MA)).ToString
+            inData.init.MAMAX = Math.Max(DefinitionInputData.MinMAMAX, CInt(inData.op01.MA)).ToString
         End If
 
         ' Check maximum value of MAMAX
@@ -2594,7 +2594,7 @@ L1:
         If CSng(inData.init.GTT) < 0 Then
             SetMsgWarningReadInputData(errMsgGetDataInitGTT)
             ' Only a negative value is replaced; 0 is kept.
-            inData.init.GTT = 9.8F.ToString
+            inData.init.GTT = DefinitionInputData.DefGTT.ToString
         End If
 
         ' Check calculation method of Rayleigh damping constant
@@ -2660,7 +2660,7 @@ L1:
         ' If input FMAX < 0 or 1.E10 < FMAX then error
         If inData.op01.FMAX <> String.Empty Then
             ' FMAX must be from 0 to 1.0E+10; a blank FMAX is not checked.
-            If CSng(inData.op01.FMAX) < 0 Or 1.0E+10F < CSng(inData.op01.FMAX) Then
+            If CSng(inData.op01.FMAX) < 0 Or DefinitionInputData.MaxOp01FMAX < CSng(inData.op01.FMAX) Then
                 SetMsgWarningReadInputData(errMsgGetDataOp01FMAX)
                 inData.op01.FMAX = ""
             End If
@@ -2817,21 +2817,21 @@ L1:
         ' Warning when it is less than 0
         If CInt(inData.op04.ITMAX) < 0 Then
             SetMsgWarningReadInputData(errMsgGetDataOp04ITMAX)
-            inData.op04.ITMAX = 1.ToString
+            inData.op04.ITMAX = DefinitionInputData.DefITMAX.ToString
         End If
         ' Check  Convergence condition (Shear Modulus)
         ' Warning when it is less than 1.e-10
-        If CSng(inData.op04.ERR) < 1.0E-10F Then
+        If CSng(inData.op04.ERR) < DefinitionInputData.MinOp04ERR Then
             ' ERR and PRMUL below 1.0E-10, including 0, are replaced: ERR by 5.0 and PRMUL by
             ' 0.65. The message texts repeat these numbers.
             SetMsgWarningReadInputData(errMsgGetDataOp04ERR)
-            inData.op04.ERR = 5.0F.ToString
+            inData.op04.ERR = DefinitionInputData.DefERR.ToString
         End If
         ' Check  Ratio of effective strain 
         ' Warning when it is less than 1.e-10
-        If CSng(inData.op04.PRMUL) < 1.0E-10F Then
+        If CSng(inData.op04.PRMUL) < DefinitionInputData.MinOp04PRMUL Then
             SetMsgWarningReadInputData(errMsgGetDataOp04PRMUL)
-            inData.op04.PRMUL = 0.65F.ToString
+            inData.op04.PRMUL = DefinitionInputData.DefPRMUL.ToString
         End If
 
     End Sub
@@ -2918,11 +2918,11 @@ L1:
         ' Check  Number of G/G-normalized shear modulus reduction curves
         ' NSOILT <= 9999
         ' Warning when it is more than 9999
-        If 9999 < CInt(inData.op08.NSOILT) Then
+        If DefinitionInputData.MaxCurveNum < CInt(inData.op08.NSOILT) Then
             ' ReDim Preserve corresponding to the number of normalized shear modulus reduction curve
             SetMsgWarningReadInputData(errMsgGetDataOp08NSOILT)
             ' An NSOILT above 9999 is cut, and the curves beyond it are dropped.
-            inData.op08.NSOILT = 9999.ToString
+            inData.op08.NSOILT = DefinitionInputData.MaxCurveNum.ToString
             ReDim Preserve inData.op08.Curve(CInt(inData.op08.NSOILT))
         End If
 
@@ -2931,9 +2931,9 @@ L1:
 
                 ' Check number of data
                 ' NV1 <= 40
-                If 40 < CInt(.NV1) Then
+                If DefinitionInputData.MaxCurveDataNum < CInt(.NV1) Then
                     SetMsgWarningReadInputData(errMsgGetDataOp08NV)
-                    .NV1 = 40
+                    .NV1 = DefinitionInputData.MaxCurveDataNum
                     .NV2 = .NV1
                     ReDim Preserve .X1(CInt(.NV1))
                     ReDim Preserve .X2(CInt(.NV1))
@@ -3093,25 +3093,25 @@ L1:
                 ' Check  number of terms of response wave
                 ' Warning when N > 400
                 ' Error when N < 0
-                If 400 < CInt(.N) Then
+                If DefinitionInputData.MaxOp09N < CInt(.N) Then
                     ' An N above 400 becomes 400, and a negative N becomes 300.
                     SetMsgWarningReadInputData(errMsgGetDataOp09Nmax)
-                    .N = 400
+                    .N = DefinitionInputData.MaxOp09N
                 End If
                 If CInt(.N) < 0 Then
                     SetMsgWarningReadInputData(errMsgGetDataOp09N)
-                    .N = 300
+                    .N = DefinitionInputData.DefN
                 End If
                 ' Starting time of printing response wave
                 If CSng(.T1) < 0 Then
                     SetMsgWarningReadInputData(errMsgGetDataOp09T1)
                     ' A negative T1 becomes 0.02 and a negative TN becomes 10.0.
-                    .T1 = 0.02F.ToString
+                    .T1 = DefinitionInputData.DefT1.ToString
                 End If
                 ' Ending time of printing response wave
                 If CSng(.TN) < 0 Then
                     SetMsgWarningReadInputData(errMsgGetDataOp09TN)
-                    .TN = 10.0F.ToString
+                    .TN = DefinitionInputData.DefTN.ToString
                 End If
                 ' Check Response distance from the bottom of not reserved area
                 index1 = 0
@@ -3318,9 +3318,9 @@ L1:
         ' The numbers passed here must match the replacement values in
         ' SetInputDataWithinLimitsInit: 32, MaxMaNum and 9.8.
         errMsgGetDataInitMAMAX2n = String.Format(My.Resources.errMsgGetDataInitMAMAX2n, strOpInit, vbCrLf, DefinitionInputData.MaxMaNum)
-        errMsgGetDataInitMAMAXmin = String.Format(My.Resources.errMsgGetDataInitMAMAXmin, strOpInit, 32, vbCrLf, Math.Max(32, CInt(inData.op01.MA)))
+        errMsgGetDataInitMAMAXmin = String.Format(My.Resources.errMsgGetDataInitMAMAXmin, strOpInit, DefinitionInputData.MinMAMAX, vbCrLf, Math.Max(DefinitionInputData.MinMAMAX, CInt(inData.op01.MA)))
         errMsgGetDataInitMAMAXmax = String.Format(My.Resources.errMsgGetDataInitMAMAXmax, strOpInit, DefinitionInputData.MaxMaNum, vbCrLf, DefinitionInputData.MaxMaNum)
-        errMsgGetDataInitGTT = String.Format(My.Resources.errMsgGetDataInitGTT, strOpInit, vbCrLf, 9.8F)
+        errMsgGetDataInitGTT = String.Format(My.Resources.errMsgGetDataInitGTT, strOpInit, vbCrLf, DefinitionInputData.DefGTT)
         errMsgGetDataInitKEYDAMPR = String.Format(My.Resources.errMsgGetDataInitKEYDAMPR, strOpInit)
 
         Dim msgOp As String
@@ -3360,10 +3360,10 @@ L1:
         msgOp = String.Format(My.Resources.msgOpNoFmt, noOp.ToString, vbCrLf)
 
         errMsgGetDataOp04KS = String.Format(My.Resources.errMsgGetDataOp04KS, msgOp, vbCrLf)
-        errMsgGetDataOp04ITMAX = String.Format(My.Resources.errMsgGetDataOp04ITMAX, msgOp, vbCrLf, CByte(1))
+        errMsgGetDataOp04ITMAX = String.Format(My.Resources.errMsgGetDataOp04ITMAX, msgOp, vbCrLf, DefinitionInputData.DefITMAX)
         ' 5.0 and 0.65 must match the defaults set in SetInputDataWithinLimitsOp04.
-        errMsgGetDataOp04ERR = String.Format(My.Resources.errMsgGetDataOp04ERR, msgOp, 1.0E-10F, vbCrLf, 5.0F)
-        errMsgGetDataOp04PRMUL = String.Format(My.Resources.errMsgGetDataOp04PRMUL, msgOp, 1.0E-10F, vbCrLf, 0.65F)
+        errMsgGetDataOp04ERR = String.Format(My.Resources.errMsgGetDataOp04ERR, msgOp, DefinitionInputData.MinOp04ERR, vbCrLf, DefinitionInputData.DefERR)
+        errMsgGetDataOp04PRMUL = String.Format(My.Resources.errMsgGetDataOp04PRMUL, msgOp, DefinitionInputData.MinOp04PRMUL, vbCrLf, DefinitionInputData.DefPRMUL)
 
         ' Option No. 05, 17, 18, 19
         Dim noOp05 As Byte = 5 : Dim noOp17 As Byte = 17 : Dim noOp18 As Byte = 18
@@ -3382,8 +3382,8 @@ L1:
         msgOp = String.Format(My.Resources.msgOpNoFmt, noOp.ToString, vbCrLf)
 
         ' 9999 and 40 must match the limits in SetInputDataWithinLimitsOp08.
-        errMsgGetDataOp08NSOILT = String.Format(My.Resources.errMsgGetDataOp08NSOILT, msgOp, CShort(9999))
-        errMsgGetDataOp08NV = String.Format(My.Resources.errMsgGetDataOp08NV, msgOp, CByte(40))
+        errMsgGetDataOp08NSOILT = String.Format(My.Resources.errMsgGetDataOp08NSOILT, msgOp, DefinitionInputData.MaxCurveNum)
+        errMsgGetDataOp08NV = String.Format(My.Resources.errMsgGetDataOp08NV, msgOp, DefinitionInputData.MaxCurveDataNum)
         errMsgGetDataOp08INTERP = String.Format(My.Resources.errMsgGetDataOp08INTERP, msgOp, vbCrLf, My.Resources.op08_ip_0, String.Empty)
         errMsgGetDataOp08MEXTR = String.Format(My.Resources.errMsgGetDataOp08MEXTR, msgOp, vbCrLf, My.Resources.op08_ep_0, String.Empty)
         errMsgGetDataOp08X1 = String.Format(My.Resources.errMsgGetDataOp08X1, msgOp, vbCrLf)
@@ -3401,10 +3401,10 @@ L1:
         errMsgGetDataOp09KA = String.Format(My.Resources.errMsgGetDataOp09KA, msgOp, vbCrLf)
         errMsgGetDataOp09KV = String.Format(My.Resources.errMsgGetDataOp09KV, msgOp, vbCrLf)
         errMsgGetDataOp09KD = String.Format(My.Resources.errMsgGetDataOp09KD, msgOp, vbCrLf)
-        errMsgGetDataOp09Nmax = String.Format(My.Resources.errMsgGetDataOp09Nmax, msgOp, CShort(400))
-        errMsgGetDataOp09N = String.Format(My.Resources.errMsgGetDataOp09N, msgOp, vbCrLf, CShort(300))
-        errMsgGetDataOp09T1 = String.Format(My.Resources.errMsgGetDataOp09T1, msgOp, vbCrLf, 0.02F)
-        errMsgGetDataOp09TN = String.Format(My.Resources.errMsgGetDataOp09TN, msgOp, vbCrLf, 10.0F)
+        errMsgGetDataOp09Nmax = String.Format(My.Resources.errMsgGetDataOp09Nmax, msgOp, DefinitionInputData.MaxOp09N)
+        errMsgGetDataOp09N = String.Format(My.Resources.errMsgGetDataOp09N, msgOp, vbCrLf, DefinitionInputData.DefN)
+        errMsgGetDataOp09T1 = String.Format(My.Resources.errMsgGetDataOp09T1, msgOp, vbCrLf, DefinitionInputData.DefT1)
+        errMsgGetDataOp09TN = String.Format(My.Resources.errMsgGetDataOp09TN, msgOp, vbCrLf, DefinitionInputData.DefTN)
         errMsgGetDataOp09ZLD = String.Format(My.Resources.errMsgGetDataOp09ZLD, msgOp, vbCrLf)
 
         ' Option No. 15
