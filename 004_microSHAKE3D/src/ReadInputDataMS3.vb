@@ -372,7 +372,7 @@ Module ReadInputDataMS3
         For Each line As String In inputLines
             ' Only lines whose first character is "*" are skipped as comments. A "*" further along
             ' does not mark a comment, and blank lines still reach the readers.
-            If InStr(line, "*") <> 1 Then
+            If InStr(line, DefinitionInputData.CommentTag) <> 1 Then
                 ' isOptionCard decides how a line is read. False sends it to the reader of the
                 ' current option; True treats it as a possible "OPTnn" header. A line that is not
                 ' a header, met in header mode, is dropped, but cardNo and lineNo are still reset
@@ -410,10 +410,10 @@ Module ReadInputDataMS3
 
         ' Returning the current option leaves optionNo unchanged for lines that are not headers.
         GetOptionNo = DefinitionInputData.optionNo
-        If Left(line, 3).ToUpper <> "OPT" Then Exit Function
+        If Left(line, 3).ToUpper <> DefinitionInputData.OptTag Then Exit Function
 
         ' Get No. of Operation
-        GetOptionNo = CByte(Mid(line, Len("OPT") + 1, 2))
+        GetOptionNo = CByte(Mid(line, Len(DefinitionInputData.OptTag) + 1, DefinitionInputData.LenOptionNo))
         ' The lines after a header belong to that option.
         DefinitionInputData.isOptionCard = False
 

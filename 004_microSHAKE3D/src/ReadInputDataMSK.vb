@@ -26,7 +26,7 @@ Module ReadInputDataMSK
     For Each line In inputLines
       ' Lines starting with '*' are skipped. An empty line has no '*' and is handed to the parser
       ' like any other.
-      If InStr(line, "*") <> 1 Then
+      If InStr(line, DefinitionInputData.CommentTag) <> 1 Then
         Select Case DefinitionInputData.isOptionCard
           Case False
             ' Each data line is parsed under the most recent option number. A False result stops

@@ -11,7 +11,7 @@ Module WriteInputDataMS3
     Friend Function WriteInputData(ByVal inFile As String, ByVal inData As MS3InputData) As Boolean
         Dim fc As Boolean = False
         ' Slots 0 to 5 are kept for the six title rows and slot 6 for the START banner.
-        Dim lines(6) As String
+        Dim lines(TitleRows) As String
 
         If Not SetWriteLines(inData, lines) Then Exit Function
 
@@ -24,7 +24,7 @@ Module WriteInputDataMS3
     Private Function SetWriteLines(ByVal inData As MS3InputData, ByRef lines() As String) As Boolean
         Dim fc As Boolean = False
         ' Data starts at row 6, right after the six reserved title rows.
-        Dim rowNum As Integer = 6
+        Dim rowNum As Integer = TitleRows
 
         If Not SetStartLine(lines, rowNum) Then Exit Function
         If Not SetDataLines(inData, lines, rowNum) Then Exit Function
@@ -43,8 +43,8 @@ Module WriteInputDataMS3
 
         ' Dashes pad the banner to 80 columns. For example, a 10-character OpNoLineL plus " START
         ' " (7) gives 63 dashes.
-        OpNoLineR = RepeatChr("-", 80 - Len(OpNoLineL) - Len(" START "))
-        lines(rowNum) = OpNoLineL & " START " & OpNoLineR
+        OpNoLineR = RepeatChr(SepTag, Len1Line - Len(OpNoLineL) - Len(StartTag))
+        lines(rowNum) = OpNoLineL & StartTag & OpNoLineR
         rowNum += 1
         ' Each writer leaves one empty slot at lines(rowNum) for the next writer. SetEndLine
         ' depends on that slot.
@@ -478,7 +478,7 @@ L0:
         If Not SetOptionCardLines(lines, rowNum, 9) Then Exit Function
 
         ' Room for the three rows and the spare slot.
-        ReDim Preserve lines(rowNum + 3)
+        ReDim Preserve lines(rowNum + Op09Rows)
         With inData.op09(index)
             lines(rowNum) = .LL1.PadLeft(5) & .LT1.PadLeft(5)
             rowNum += 1
@@ -593,14 +593,14 @@ L0:
 
         ' Grows the array by the three header rows. The slot left at the new rowNum then holds the
         ' option's first data row.
-        ReDim Preserve lines(rowNum + 3)
+        ReDim Preserve lines(rowNum + OpCardRows)
         ' The trailing 1 allows for Sp1, so the banner is 80 columns wide when Sp1 is one
         ' character.
-        OpNoLineR = RepeatChr("-", 80 - Len(OpNoLineL) - Len(" OPTION ") - Len(opNo.ToString) - 1)
-        lines(rowNum) = OpNoLineL & " OPTION " & opNo.ToString & Sp1 & OpNoLineR
+        OpNoLineR = RepeatChr(SepTag, Len1Line - Len(OpNoLineL) - Len(OptionTag) - Len(opNo.ToString) - 1)
+        lines(rowNum) = OpNoLineL & OptionTag & opNo.ToString & Sp1 & OpNoLineR
         rowNum += 1
         ' The option number is right-aligned in two columns, for example "OPT 1" and "OPT20".
-        lines(rowNum) = "OPT" & opNo.ToString.PadLeft(2)
+        lines(rowNum) = OptTag & opNo.ToString.PadLeft(LenOptionNo)
         rowNum += 1
         lines(rowNum) = ColLine
         rowNum += 1
@@ -618,8 +618,8 @@ L0:
         Dim fc As Boolean = False
         On Error GoTo L0
 
-        OpNoLineR = RepeatChr("-", 80 - Len(OpNoLineL) - Len(" END "))
-        lines(rowNum) = OpNoLineL & " END " & OpNoLineR
+        OpNoLineR = RepeatChr(SepTag, Len1Line - Len(OpNoLineL) - Len(EndTag))
+        lines(rowNum) = OpNoLineL & EndTag & OpNoLineR
 
         Return (True)
 L0:
@@ -634,16 +634,16 @@ L0:
 
         ' Every title row starts with "*". Rows 1 and 6 total 80 columns, and the rows fill slots
         ' 0 to 5.
-        For i = 1 To 6
-            titleLine = "*"
+        For i = 1 To TitleRows
+            titleLine = CommentTag
             Select Case i
-                Case 1, 6 : titleLine &= RepeatChr("-", 79)
+                Case 1, 6 : titleLine &= RepeatChr(SepTag, 79)
                 Case 2
                     ' The stored save time is the moment the header is built, and it is kept in
                     ' SaveDateTime.
                     SaveDateTime = Now
                     titleLine &= SaveDateTime.ToString.PadLeft(79)
-                Case 3 : titleLine &= "Input Data".PadLeft(20)
+                Case 3 : titleLine &= TitleTag.PadLeft(20)
                 Case 4 : titleLine &= TitleName.PadLeft(65)
             End Select
             lines(i - 1) = titleLine
