@@ -548,7 +548,7 @@ GetMskInputDataOp19Card1Error:
     DivideMskInputDataOp05171819 = False
     On Error GoTo DivideMskInputDataOp05171819Error
     With mskOp05171819(0)
-      For i = 1 To 120
+      For i = 1 To DefinitionInputData.MskMaxLayerNum
         Dim indexDat As Byte
         ' Only entries 1-120 are scanned. A zero or negative LL5 marks an unused slot.
         If .LL5(i) > 0 Then
@@ -1010,8 +1010,8 @@ GetMskInputDataOp11Error:
     mskInData.op12.NSW = CInt(Mid$(line, p, 5))
     p = p + 5
     mskInData.op12.N = CInt(Mid$(line, p, 5))
-    If 2048 < mskInData.op12.N Then
-      mskInData.op12.N = 2048  '2048を入れる
+    If DefinitionInputData.MskMaxPlotNum < mskInData.op12.N Then
+      mskInData.op12.N = DefinitionInputData.MskMaxPlotNum  '2048を入れる
     End If
 
     GetMskInputDataOp12 = True
@@ -1058,9 +1058,9 @@ GetMskInputDataOp12Error:
       .LNSW = CInt(Mid$(line, p, 5))
       p = p + 5
       .LLL = CInt(Mid$(line, p, 5))
-      If 2048 < .LLL Then
+      If DefinitionInputData.MskMaxPlotNum < .LLL Then
         '2048を入れる
-        .LLL = 2048
+        .LLL = DefinitionInputData.MskMaxPlotNum
       End If
     End With
 
@@ -1086,7 +1086,7 @@ GetMskInputDataOp13Error:
     mskInData.op14.NSKIP = CInt(Left$(line, 5))
     p = p + 5
     mskInData.op14.NN = CInt(Mid$(line, p, 5))
-    If 2048 < mskInData.op14.NN Then mskInData.op14.NN = 2048
+    If DefinitionInputData.MskMaxPlotNum < mskInData.op14.NN Then mskInData.op14.NN = DefinitionInputData.MskMaxPlotNum
 
     GetMskInputDataOp14 = True
     DefinitionInputData.isOptionCard = True
@@ -1250,7 +1250,7 @@ GetMskInputDataOp16Error:
     ms3Op01.FMAX = CStr(mskOp01.FMAX)
     ms3Op01.TITLE = mskOp01.TITLE
     With ms3Op01.InWave(1)
-      .INWFLG = CStr(CByte(1))
+      .INWFLG = CStr(DefinitionInputData.DefFlg1)
       .FNAME = mskOp01.FNAME
       .XF = CStr(mskOp01.XF)
       .XMAX = CStr(mskOp01.XMAX)
@@ -1280,7 +1280,7 @@ GetMskInputDataOp16Error:
         .VS = CStr(mskOp02.LAYER(i).VS)
         ' POM gets the P-wave velocity for Poisson's ratio 0.4375: 2(1 - 0.4375)/(1 - 0.875) = 9,
         ' so Vp = 3 Vs, and VS 200 gives 600.
-        .POM = CStr(CalcVpFromVs(CSng(.VS), 0.4375))
+        .POM = CStr(CalcVpFromVs(CSng(.VS), DefinitionInputData.AssumpPO))
         .B = CStr(mskOp02.LAYER(i).B)
       End With
     Next   'i
@@ -1358,8 +1358,8 @@ GetMskInputDataOp16Error:
       With ms3Op08.Curve(i)
         .NV1 = CStr(mskOp08.CURVE(i).NV1)
         .ID1 = mskOp08.CURVE(i).ID1
-        .INTERP = CStr(CByte(0))
-        .MEXTR = CStr(CByte(0))
+        .INTERP = CStr(DefinitionInputData.DefFlg0)
+        .MEXTR = CStr(DefinitionInputData.DefFlg0)
         .NV2 = CStr(mskOp08.CURVE(i).NV2)
         .ID2 = mskOp08.CURVE(i).ID2
         .RedimPreserve()
