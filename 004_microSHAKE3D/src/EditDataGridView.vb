@@ -104,8 +104,7 @@ L0:
                                 ' Longer values are shortened to the text box column's
                                 ' MaxInputLength.
                                 Dim MaxLen As Integer = CType(dgv.Columns(initCol + j), DataGridViewTextBoxColumn).MaxInputLength
-                                Dim value As String = ModifyDataLen(sarr(j).ToString.Trim, MaxLen)
-                                dgv(initCol + j, initRow + i).Value = value
+                                dgv(initCol + j, initRow + i).Value = ModifyDataLen(sarr(j).ToString.Trim, MaxLen)
                             End If
                         Catch ex As Exception
                         End Try

@@ -82,8 +82,7 @@ Public Class InputDataOp15
             ' The first header goes to the top-left cell, so 7 headers give 6 columns.
             .ColumnCount = colHeader.Length - 1
             ' ヘッダー表示
-            Dim langCode As String = MS3DMain.selLang.Substring(0, 2)
-            Select Case langCode
+            Select Case MS3DMain.selLang.Substring(0, 2)
                 Case "ja"
                     .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
                     .ColumnHeadersHeight = colHeaderHeight

@@ -150,8 +150,7 @@ Public Class MS3DMain
             isInputFileOpened = ReadInputDataMS3.ReadInputData(inputDataFile, DefinitionInputData.setOption)
             Select Case isInputFileOpened
                 Case False
-                    Dim strOpNoStr As String = String.Format(strOpNo, optionNo.ToString)
-                    ShowErrorMessageBox(My.Resources.errMsgGetData & strOpNoStr)
+                    ShowErrorMessageBox(My.Resources.errMsgGetData & String.Format(strOpNo, optionNo.ToString))
                 Case IsSuccess
                     ShowInfoMessageBox(My.Resources.msgGetData)
                     MenuEdit.Enabled = True
@@ -179,8 +178,7 @@ Public Class MS3DMain
             isInputFileOpened = ReadInputDataMSK.ReadMskInputData(inputDataFile, DefinitionInputData.setOption)
             Select Case isInputFileOpened
                 Case False
-                    Dim strOpNoStr As String = String.Format(strOpNo, optionNo.ToString)
-                    ShowErrorMessageBox(My.Resources.errMsgGetData & strOpNoStr)
+                    ShowErrorMessageBox(My.Resources.errMsgGetData & String.Format(strOpNo, optionNo.ToString))
                 Case IsSuccess
                     If Not MenuEnglish.Checked Then
                         ' The Japanese branch drops the last four characters of the edit-menu
@@ -762,8 +760,7 @@ Public Class MS3DMain
         End Try
         Select Case result
             Case False
-                Dim strOpNoStr As String = String.Format(strOpNo, optionNo)
-                ShowErrorMessageBox(My.Resources.errMsgWriteData & strOpNoStr)
+                ShowErrorMessageBox(My.Resources.errMsgWriteData & String.Format(strOpNo, optionNo))
                 Return False
             Case IsSuccess
                 ShowInfoMessageBox(My.Resources.msgWriteData)

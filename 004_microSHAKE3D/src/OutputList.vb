@@ -83,9 +83,7 @@ Public Class OutputList
         ' The depth text ends at index 19 of the separator. 12.5 gives " 12.50 ", 7 characters at
         ' indexes 13 to 19.
         Dim startIndex As Integer = 19 - str1.Length + 1
-        Dim outStr As String = outLstSep.Remove(startIndex, str1.Length).Insert(startIndex, str1)
-
-        Return outStr
+        Return outLstSep.Remove(startIndex, str1.Length).Insert(startIndex, str1)
     End Function
 
     ' 指定層の最下端の情報をリストの設定
