@@ -57,7 +57,7 @@ L0:
         For I = 0 To dgv.SelectedCells.Count - 1
             Select Case dgv.SelectedCells(I).OwningColumn.CellType.Name
                 Case "DataGridViewTextBoxCell" : dgv.SelectedCells(I).Value = String.Empty
-                Case "DataGridViewCheckBoxCell" : dgv.SelectedCells(I).Value = CBool(False)
+                Case "DataGridViewCheckBoxCell" : dgv.SelectedCells(I).Value = False
             End Select
         Next I
 L0:

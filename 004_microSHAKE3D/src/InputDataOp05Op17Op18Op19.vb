@@ -296,9 +296,9 @@ Public Class InputDataOp05Op17Op18Op19
                         Case 19
                             ' The target entry depends on the column and the chosen setting; for
                             ' option 19 it also depends on the reference type.
-                            index = setIndexOp19(CInt(kijunT), c, CInt(lp))
+                            index = setIndexOp19(kijunT, c, lp)
                         Case Else
-                            index = setIndex(c, CInt(lp))
+                            index = setIndex(c, lp)
                     End Select
 
                     With op05(index)
