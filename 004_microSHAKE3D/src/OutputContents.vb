@@ -194,7 +194,7 @@ Partial Public Class OutputContents
         End If
 
         ' The list is filled only once no further combo is needed.
-        If newId = 99 OrElse newId = 99 Then
+        If newId = 99 Then
             SetListItem(ListItem, selectItemID, outData)
         End If
 
