@@ -22,7 +22,7 @@ Public Class DialogRunning
 
         ' --- Löser starten ---
         ' Implicitly creates thread.
-        Dim obj As System.Threading.Timer = New System.Threading.Timer( _
+        Dim solverTimer As System.Threading.Timer = New System.Threading.Timer( _
             AddressOf Tick, Nothing, 0, Timeout.Infinite)
     End Sub
     Private Sub TimerEffect_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EffectTimer.Tick

@@ -198,8 +198,8 @@ Public Class InputDataOp08
 	End Sub
 
 	Private Sub AddCurveListItem(ByVal index As Integer, ByVal str As String)
-		Dim str2() As String = {index.ToString.PadLeft(cvNoLen), str}
-		Me.ListCurve.Items.Add(New ListViewItem(str2))
+		Dim itemTexts() As String = {index.ToString.PadLeft(cvNoLen), str}
+		Me.ListCurve.Items.Add(New ListViewItem(itemTexts))
 	End Sub
 
 	Private Sub InitializeCurveDataGrid()

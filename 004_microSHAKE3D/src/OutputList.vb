@@ -79,11 +79,11 @@ Public Class OutputList
 
     ' 深さの行を設定
     Private Function SetLineOfDepth(ByVal depth As Single) As String
-        Dim str1 As String = Space(1) + Format(depth, Fmt2Dec) + Space(1)
+        Dim depthText As String = Space(1) + Format(depth, Fmt2Dec) + Space(1)
         ' The depth text ends at index 19 of the separator. 12.5 gives " 12.50 ", 7 characters at
         ' indexes 13 to 19.
-        Dim startIndex As Integer = 19 - str1.Length + 1
-        Return outLstSep.Remove(startIndex, str1.Length).Insert(startIndex, str1)
+        Dim startIndex As Integer = 19 - depthText.Length + 1
+        Return outLstSep.Remove(startIndex, depthText.Length).Insert(startIndex, depthText)
     End Function
 
     ' 指定層の最下端の情報をリストの設定
