@@ -146,7 +146,7 @@ ByVal index As Integer) As RadioButton
             ' Blank gravity defaults to 9.8, formatted with the current culture, so the decimal
             ' separator may be a comma. The other text fields are stored as typed, without
             ' parsing.
-            inData.init.GTT = CSng(9.8).ToString
+            inData.init.GTT = DefGTT.ToString
         Else
             inData.init.GTT = TextGTT.Text.Trim
         End If
@@ -171,21 +171,21 @@ ByVal index As Integer) As RadioButton
         ' DefinitionInputData.inputData.op04.ITMAX <- TextITMAX.Text
         If TextITMAX.Text.Trim = vbNullString Then
             ' Blank ITMAX defaults to 1; ERR and PRMUL below default to 5 and 0.65.
-            inData.op04.ITMAX = CByte(1).ToString
+            inData.op04.ITMAX = DefITMAX.ToString
         Else
             inData.op04.ITMAX = TextITMAX.Text.Trim
         End If
         ' ERR
         ' DefinitionInputData.inputData.op04.ERR <- TextERR.Text
         If TextERR.Text.Trim = vbNullString Then
-            inData.op04.ERR = CSng(5.0).ToString
+            inData.op04.ERR = DefERR.ToString
         Else
             inData.op04.ERR = TextERR.Text.Trim
         End If
         ' PRMUL
         ' DefinitionInputData.inputData.op04.PRMUL <- TextPRMUL.Text
         If TextPRMUL.Text.Trim = vbNullString Then
-            inData.op04.PRMUL = CSng(0.65).ToString
+            inData.op04.PRMUL = DefPRMUL.ToString
         Else
             inData.op04.PRMUL = TextPRMUL.Text.Trim
         End If

@@ -228,7 +228,7 @@ Public Class InputDataOp08
 			Next
 
 			' 40 rows are the most points a curve can hold; SetDataOp08 stops at the same limit.
-			.RowCount = 40
+			.RowCount = MaxCurveDataNum
 			.RowHeadersWidth = dataWidth(0)
 
 			For i As Integer = 1 To .RowCount
@@ -339,7 +339,7 @@ Public Class InputDataOp08
 			' Arrays are sized for 40 points and later cut to the count read. Points stop at the
 			' first blank X cell, so rows 1–5 filled and row 6 blank give NV1 = "5". If all 40
 			' rows are filled, NV1 stays "40".
-			.NV1 = CByte(40).ToString
+			.NV1 = MaxCurveDataNum.ToString
 			.NV2 = .NV1
 			.Initialize()
 
@@ -356,7 +356,7 @@ Public Class InputDataOp08
 					.Y2(lastDataNo) = Me.DataCurve.Item(2, lastDataNo - 1).Value.ToString
 				End If
 				lastDataNo += 1
-			Loop Until lastDataNo > 40
+			Loop Until lastDataNo > MaxCurveDataNum
 
 			.X2 = .X1
 			' An INTERP item must be selected here; ShowDataOp08 always selects one.

@@ -269,10 +269,10 @@ Public Class InputDataOp09
         dgv("ColKA", LL1 - 1).Value = True
         dgv("ColKV", LL1 - 1).Value = True
         dgv("ColKD", LL1 - 1).Value = True
-        dgv("ColN", LL1 - 1).Value = CShort(300)
-        dgv("ColT1", LL1 - 1).Value = CSng(2 * 0.01)
-        dgv("ColTN", LL1 - 1).Value = CSng(10)
-        dgv(ColZLD(1), LL1 - 1).Value = CSng(5 * 0.01)
+        dgv("ColN", LL1 - 1).Value = DefN
+        dgv("ColT1", LL1 - 1).Value = DefT1
+        dgv("ColTN", LL1 - 1).Value = DefTN
+        dgv(ColZLD(1), LL1 - 1).Value = DefZLD
 
     End Sub
 

@@ -179,7 +179,7 @@ Public Class InputDataOp15
             dgv.Item("ColLINT0", rowIndex).Value = True
             dgv.Item("ColLINT1", rowIndex).Value = False
             dgv.Item("ColKP", rowIndex).Value = True
-            dgv.Item("ColDFA", rowIndex).Value = 0.0F
+            dgv.Item("ColDFA", rowIndex).Value = DefDFA
         Next
     End Sub
 
@@ -212,7 +212,7 @@ Public Class InputDataOp15
                             .LOTP = kindOfLOUT.ToString
                             ' KP is always saved as 1, since its column is hidden and cannot be
                             ' edited.
-                            .KP = CByte(1).ToString
+                            .KP = DefKP.ToString
                             .DFA = dgv.Item("ColDFA", rowIndex(kindOfLOUT)).Value
                             .IDAMP = Trim(dgv.Item("ColIDAMP", rowIndex(kindOfLOUT)).Value)
 

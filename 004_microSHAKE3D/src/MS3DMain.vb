@@ -185,12 +185,12 @@ Public Class MS3DMain
                         ' caption and the English branch drops the first one. Changing those
                         ' captions in the resources must keep this trimming right. CStr follows
                         ' the current culture's decimal separator.
-                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(0.4375),
+                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(AssumpPO),
                                                                My.Resources.MenuEdit_Text.Substring(0, My.Resources.MenuEdit_Text.Length - 4),
                                                                My.Resources.frmTextOp05to19.Trim())
                         ShowInfoMessageBox(mskStr)
                     Else
-                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(0.4375),
+                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(AssumpPO),
                                                                My.Resources.MenuEdit_Text.Substring(1),
                                                                My.Resources.MenuOp_Text.Trim())
                         ShowInfoMessageBox(mskStr)
