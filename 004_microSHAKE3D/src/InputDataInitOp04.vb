@@ -35,7 +35,7 @@ ByVal e As System.EventArgs) Handles MyBase.Load
         SetDataInitOp04(DefinitionInputData.inputData)
         ' Обновляем setOption и Меняем Stutus Edit (за форме MS 3D Main)
         ModuleMS3D.AddOptionNo( _
-        DefinitionInputData.setOption, 4)
+        DefinitionInputData.setOption, opNo04)
         ' Меняем Stutus Edit (за форме MS 3D Main)
         MS3DMain.isEdited = True
         ' isEdited must be set first, since its value is passed here to update the main title.

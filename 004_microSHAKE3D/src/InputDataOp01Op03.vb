@@ -373,9 +373,9 @@ Public Class InputDataOp01Op03
         ' The data is written before options 1, 3 and 30 are marked as set and the main form is
         ' flagged as edited.
         SetDataOp01Op03(DefinitionInputData.inputData)
-        AddOptionNo(DefinitionInputData.setOption, 1)
-        AddOptionNo(DefinitionInputData.setOption, 3)
-        AddOptionNo(DefinitionInputData.setOption, 30)
+        AddOptionNo(DefinitionInputData.setOption, opNo01)
+        AddOptionNo(DefinitionInputData.setOption, opNo03)
+        AddOptionNo(DefinitionInputData.setOption, opNo30)
         MS3DMain.isEdited = True
         MS3DMain.SetFormMSMainText(MS3DMain.isEdited)
 

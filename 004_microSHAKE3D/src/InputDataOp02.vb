@@ -113,7 +113,7 @@ Public Class InputDataOp02
     End Sub
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         SetDataOp02(inputData)
-        AddOptionNo(setOption, 2)
+        AddOptionNo(setOption, opNo02)
         MS3DMain.isEdited = True
         MS3DMain.SetFormMSMainText(MS3DMain.isEdited)
         Me.Close()

@@ -26,19 +26,19 @@ Public Class InputDataOp05Op17Op18Op19
         Me.Text = My.Resources.frmTextOp05to19
         ' opNo must be 5, 17, 18 or 19. Otherwise nothing is loaded and later loops fail.
         Select Case opNo
-            Case 5
+            Case opNo05
                 ' The dialog edits a clone, which is written back only in the OK handler.
                 op05171819 = inputData.op05.Clone
                 Me.Text &= My.Resources.frmTextOp05
-            Case 17
+            Case opNo17
                 op05171819 = inputData.op17.Clone
                 Me.Text &= My.Resources.frmTextOp17
                 ' Option 17 hides the reference layer and type controls.
                 Me.SetVisibleOp19(False)
-            Case 18
+            Case opNo18
                 op05171819 = inputData.op18.Clone
                 Me.Text &= My.Resources.frmTextOp18
-            Case 19
+            Case opNo19
                 op05171819 = inputData.op19.Clone
                 Me.Text &= My.Resources.frmTextOp19
         End Select
@@ -93,13 +93,13 @@ Public Class InputDataOp05Op17Op18Op19
         Call SetDataOp05(op05171819, Me.DataOp05, ml, Me.opNo)
 
         Select Case opNo
-            Case 5
+            Case opNo05
                 DefinitionInputData.inputData.op05 = op05171819.Clone
-            Case 17
+            Case opNo17
                 DefinitionInputData.inputData.op17 = op05171819.Clone
-            Case 18
+            Case opNo18
                 DefinitionInputData.inputData.op18 = op05171819.Clone
-            Case 19
+            Case opNo19
                 DefinitionInputData.inputData.op19 = op05171819.Clone
         End Select
         AddOptionNo(setOption, opNo)
@@ -245,7 +245,7 @@ Public Class InputDataOp05Op17Op18Op19
     ''' <remarks></remarks>
     Private Sub SetDefaultDataOp05(ByRef dgv As DataGridView, ByVal op05() As DefinitionInputData.Option05171819, ByVal ML As Integer)
         Select Case opNo
-            Case 19
+            Case opNo19
                 ' Option 19 defaults the reference layer to ML and the type to entry 0.
                 TextKIJUNL.Text = ML.ToString
                 RadioKIJUNT(CInt(op05(0).KIJUNT)).Checked = True
@@ -293,7 +293,7 @@ Public Class InputDataOp05Op17Op18Op19
                     Continue For
                 Else
                     Select Case opNo
-                        Case 19
+                        Case opNo19
                             ' The target entry depends on the column and the chosen setting; for
                             ' option 19 it also depends on the reference type.
                             index = setIndexOp19(kijunT, c, lp)

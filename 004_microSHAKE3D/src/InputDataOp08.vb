@@ -168,7 +168,7 @@ Public Class InputDataOp08
 		ButtonSetCurve_Click(sender, e)
 		SetDataOp08DTITLE(editedOp08)
 		inputData.op08 = CopyDataOp08(editedOp08)
-		Call AddOptionNo(setOption, 8)
+		Call AddOptionNo(setOption, opNo08)
 		MS3DMain.isEdited = True
 		MS3DMain.SetFormMSMainText(MS3DMain.isEdited)
 		Me.Close()

@@ -131,7 +131,7 @@ Public Class InputDataOp09
         SetDataOp09(inputData.op09, DataOp09, ml)
 
         '### 入力されたオプション番号の配列への追加
-        ModuleMS3D.AddOptionNo(setOption, 9)
+        ModuleMS3D.AddOptionNo(setOption, opNo09)
 
         '### 編集済フラグをたてる
         MS3DMain.isEdited = True

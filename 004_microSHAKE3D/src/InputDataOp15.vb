@@ -54,7 +54,7 @@ Public Class InputDataOp15
         ' Records are written before option 15 is registered and the main form is marked as
         ' edited.
         SetDataOp15(inputData.op15, Me.DataOp15, mlCount)
-        AddOptionNo(setOption, 15)
+        AddOptionNo(setOption, opNo15)
         MS3DMain.isEdited = True
         MS3DMain.SetFormMSMainText(MS3DMain.isEdited)
         Me.Close()

@@ -71,7 +71,7 @@ Public Class InputDataOp16Op21
 
         SetDataOp16(inputData.op16op21, Me.DataOp16, ML)
 
-        AddOptionNo(setOption, 16)
+        AddOptionNo(setOption, opNo16)
 
         My.Forms.MS3DMain.isEdited = True
         My.Forms.MS3DMain.SetFormMSMainText(My.Forms.MS3DMain.isEdited)

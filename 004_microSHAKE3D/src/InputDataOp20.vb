@@ -17,7 +17,7 @@ Public Class InputDataOp20
 
         SetDataOp20(inputData)
 
-        AddOptionNo(setOption, 20)
+        AddOptionNo(setOption, opNo20)
 
         My.Forms.MS3DMain.isEdited = True
         My.Forms.MS3DMain.SetFormMSMainText(My.Forms.MS3DMain.isEdited)

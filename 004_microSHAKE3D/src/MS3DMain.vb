@@ -279,8 +279,8 @@ Public Class MS3DMain
         ' One form class serves options 5, 17, 18 and 19, so opNo must be set before the form is
         ' shown.
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 5
-        OpenSubForm(form, 5)
+        form.opNo = opNo05
+        OpenSubForm(form, opNo05)
     End Sub
 
     Private Sub MenuOp09_Click(sender As Object, e As EventArgs) Handles MenuOp09.Click
@@ -313,8 +313,8 @@ Public Class MS3DMain
             Exit Sub
         End If
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 17
-        OpenSubForm(form, 17)
+        form.opNo = opNo17
+        OpenSubForm(form, opNo17)
     End Sub
 
     Private Sub MenuOp18_Click(sender As Object, e As EventArgs) Handles MenuOp18.Click
@@ -323,8 +323,8 @@ Public Class MS3DMain
             Exit Sub
         End If
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 18
-        OpenSubForm(form, 18)
+        form.opNo = opNo18
+        OpenSubForm(form, opNo18)
     End Sub
 
     Private Sub MenuOp19_Click(sender As Object, e As EventArgs) Handles MenuOp19.Click
@@ -333,8 +333,8 @@ Public Class MS3DMain
             Exit Sub
         End If
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 19
-        OpenSubForm(form, 19)
+        form.opNo = opNo19
+        OpenSubForm(form, opNo19)
     End Sub
 
     Private Sub MenuOp20_Click(sender As Object, e As EventArgs) Handles MenuOp20.Click
