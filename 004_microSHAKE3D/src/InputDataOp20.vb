@@ -1,4 +1,4 @@
-Imports DefinitionInputData
+Imports microSHAKE_3D.DefinitionInputData
 
 Public Class InputDataOp20
 
