@@ -119,7 +119,7 @@ Public Class InputDataOp02
         Me.Close()
     End Sub
 
-    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click, ButtonCancel.Click
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         Me.Close()
     End Sub
     Private Function CheckNFLG(ByVal index As Integer) As CheckBox
