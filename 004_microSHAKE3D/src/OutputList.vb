@@ -57,7 +57,7 @@ Public Class OutputList
                 sum_h += mat.layer(j).h
             Next
 
-            Dim strH As String = Space(7)
+            Dim strH As String = Space(LenOutInputPos)
             ' " 2E" or "E+F" plus " -> " is 7 characters, the same width as the blank prefix. INT_
             ' must be 0 or 1.
             If i = op03.IN_ Then
@@ -65,11 +65,11 @@ Public Class OutputList
                 strH = astr(op03.INT_) + txtInputPosition
             End If
 
-            Dim strP As String = Space(7)
+            Dim strP As String = Space(LenOutInputPos)
             If i = mat.ml Then
                 ' The base layer label must be at most 7 Shift-JIS bytes, or Space gets a negative
                 ' count.
-                strP = Space(7 - System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(My.Resources.txtBaseLayer)) + My.Resources.txtBaseLayer
+                strP = Space(LenOutInputPos - System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(My.Resources.txtBaseLayer)) + My.Resources.txtBaseLayer
             End If
 
             outLst += vbCrLf + strH + SetLineOfDepth(sum_h) + vbCrLf + strP + SetLastMatOfLayer(mat.layer(i), op02.Layer(i))
