@@ -168,7 +168,7 @@ Public Class InputDataOp08
 		ButtonSetCurve_Click(sender, e)
 		SetDataOp08DTITLE(editedOp08)
 		inputData.op08 = CopyDataOp08(editedOp08)
-		Call AddOptionNo(setOption, 8)
+		Call AddOptionNo(setOption, opNo08)
 		MS3DMain.isEdited = True
 		MS3DMain.SetFormMSMainText(MS3DMain.isEdited)
 		Me.Close()
@@ -198,8 +198,8 @@ Public Class InputDataOp08
 	End Sub
 
 	Private Sub AddCurveListItem(ByVal index As Integer, ByVal str As String)
-		Dim str2() As String = {index.ToString.PadLeft(cvNoLen), str}
-		Me.ListCurve.Items.Add(New ListViewItem(str2))
+		Dim itemTexts() As String = {index.ToString.PadLeft(cvNoLen), str}
+		Me.ListCurve.Items.Add(New ListViewItem(itemTexts))
 	End Sub
 
 	Private Sub InitializeCurveDataGrid()
@@ -228,7 +228,7 @@ Public Class InputDataOp08
 			Next
 
 			' 40 rows are the most points a curve can hold; SetDataOp08 stops at the same limit.
-			.RowCount = 40
+			.RowCount = MaxCurveDataNum
 			.RowHeadersWidth = dataWidth(0)
 
 			For i As Integer = 1 To .RowCount
@@ -339,7 +339,7 @@ Public Class InputDataOp08
 			' Arrays are sized for 40 points and later cut to the count read. Points stop at the
 			' first blank X cell, so rows 1–5 filled and row 6 blank give NV1 = "5". If all 40
 			' rows are filled, NV1 stays "40".
-			.NV1 = CByte(40).ToString
+			.NV1 = MaxCurveDataNum.ToString
 			.NV2 = .NV1
 			.Initialize()
 
@@ -356,7 +356,7 @@ Public Class InputDataOp08
 					.Y2(lastDataNo) = Me.DataCurve.Item(2, lastDataNo - 1).Value.ToString
 				End If
 				lastDataNo += 1
-			Loop Until lastDataNo > 40
+			Loop Until lastDataNo > MaxCurveDataNum
 
 			.X2 = .X1
 			' An INTERP item must be selected here; ShowDataOp08 always selects one.

@@ -54,7 +54,7 @@ Public Class InputDataOp15
         ' Records are written before option 15 is registered and the main form is marked as
         ' edited.
         SetDataOp15(inputData.op15, Me.DataOp15, mlCount)
-        AddOptionNo(setOption, 15)
+        AddOptionNo(setOption, opNo15)
         MS3DMain.isEdited = True
         MS3DMain.SetFormMSMainText(MS3DMain.isEdited)
         Me.Close()
@@ -82,8 +82,7 @@ Public Class InputDataOp15
             ' The first header goes to the top-left cell, so 7 headers give 6 columns.
             .ColumnCount = colHeader.Length - 1
             ' ヘッダー表示
-            Dim langCode As String = MS3DMain.selLang.Substring(0, 2)
-            Select Case langCode
+            Select Case MS3DMain.selLang.Substring(0, 2)
                 Case "ja"
                     .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
                     .ColumnHeadersHeight = colHeaderHeight
@@ -180,7 +179,7 @@ Public Class InputDataOp15
             dgv.Item("ColLINT0", rowIndex).Value = True
             dgv.Item("ColLINT1", rowIndex).Value = False
             dgv.Item("ColKP", rowIndex).Value = True
-            dgv.Item("ColDFA", rowIndex).Value = 0.0F
+            dgv.Item("ColDFA", rowIndex).Value = DefDFA
         Next
     End Sub
 
@@ -213,7 +212,7 @@ Public Class InputDataOp15
                             .LOTP = kindOfLOUT.ToString
                             ' KP is always saved as 1, since its column is hidden and cannot be
                             ' edited.
-                            .KP = CByte(1).ToString
+                            .KP = DefKP.ToString
                             .DFA = dgv.Item("ColDFA", rowIndex(kindOfLOUT)).Value
                             .IDAMP = Trim(dgv.Item("ColIDAMP", rowIndex(kindOfLOUT)).Value)
 

@@ -150,8 +150,7 @@ Public Class MS3DMain
             isInputFileOpened = ReadInputDataMS3.ReadInputData(inputDataFile, DefinitionInputData.setOption)
             Select Case isInputFileOpened
                 Case False
-                    Dim strOpNoStr As String = String.Format(strOpNo, optionNo.ToString)
-                    ShowErrorMessageBox(My.Resources.errMsgGetData & strOpNoStr)
+                    ShowErrorMessageBox(My.Resources.errMsgGetData & String.Format(strOpNo, optionNo.ToString))
                 Case IsSuccess
                     ShowInfoMessageBox(My.Resources.msgGetData)
                     MenuEdit.Enabled = True
@@ -179,20 +178,19 @@ Public Class MS3DMain
             isInputFileOpened = ReadInputDataMSK.ReadMskInputData(inputDataFile, DefinitionInputData.setOption)
             Select Case isInputFileOpened
                 Case False
-                    Dim strOpNoStr As String = String.Format(strOpNo, optionNo.ToString)
-                    ShowErrorMessageBox(My.Resources.errMsgGetData & strOpNoStr)
+                    ShowErrorMessageBox(My.Resources.errMsgGetData & String.Format(strOpNo, optionNo.ToString))
                 Case IsSuccess
                     If Not MenuEnglish.Checked Then
                         ' The Japanese branch drops the last four characters of the edit-menu
                         ' caption and the English branch drops the first one. Changing those
                         ' captions in the resources must keep this trimming right. CStr follows
                         ' the current culture's decimal separator.
-                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(0.4375),
+                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(AssumpPO),
                                                                My.Resources.MenuEdit_Text.Substring(0, My.Resources.MenuEdit_Text.Length - 4),
                                                                My.Resources.frmTextOp05to19.Trim())
                         ShowInfoMessageBox(mskStr)
                     Else
-                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(0.4375),
+                        Dim mskStr As String = My.Resources.msgGetData & vbCrLf & String.Format(My.Resources.msgGetDataMsk, CStr(AssumpPO),
                                                                My.Resources.MenuEdit_Text.Substring(1),
                                                                My.Resources.MenuOp_Text.Trim())
                         ShowInfoMessageBox(mskStr)
@@ -281,8 +279,8 @@ Public Class MS3DMain
         ' One form class serves options 5, 17, 18 and 19, so opNo must be set before the form is
         ' shown.
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 5
-        OpenSubForm(form, 5)
+        form.opNo = opNo05
+        OpenSubForm(form, opNo05)
     End Sub
 
     Private Sub MenuOp09_Click(sender As Object, e As EventArgs) Handles MenuOp09.Click
@@ -315,8 +313,8 @@ Public Class MS3DMain
             Exit Sub
         End If
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 17
-        OpenSubForm(form, 17)
+        form.opNo = opNo17
+        OpenSubForm(form, opNo17)
     End Sub
 
     Private Sub MenuOp18_Click(sender As Object, e As EventArgs) Handles MenuOp18.Click
@@ -325,8 +323,8 @@ Public Class MS3DMain
             Exit Sub
         End If
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 18
-        OpenSubForm(form, 18)
+        form.opNo = opNo18
+        OpenSubForm(form, opNo18)
     End Sub
 
     Private Sub MenuOp19_Click(sender As Object, e As EventArgs) Handles MenuOp19.Click
@@ -335,8 +333,8 @@ Public Class MS3DMain
             Exit Sub
         End If
         Dim form As New InputDataOp05Op17Op18Op19()
-        form.opNo = 19
-        OpenSubForm(form, 19)
+        form.opNo = opNo19
+        OpenSubForm(form, opNo19)
     End Sub
 
     Private Sub MenuOp20_Click(sender As Object, e As EventArgs) Handles MenuOp20.Click
@@ -762,8 +760,7 @@ Public Class MS3DMain
         End Try
         Select Case result
             Case False
-                Dim strOpNoStr As String = String.Format(strOpNo, optionNo)
-                ShowErrorMessageBox(My.Resources.errMsgWriteData & strOpNoStr)
+                ShowErrorMessageBox(My.Resources.errMsgWriteData & String.Format(strOpNo, optionNo))
                 Return False
             Case IsSuccess
                 ShowInfoMessageBox(My.Resources.msgWriteData)

@@ -57,7 +57,7 @@ Public Class OutputList
                 sum_h += mat.layer(j).h
             Next
 
-            Dim strH As String = Space(7)
+            Dim strH As String = Space(LenOutInputPos)
             ' " 2E" or "E+F" plus " -> " is 7 characters, the same width as the blank prefix. INT_
             ' must be 0 or 1.
             If i = op03.IN_ Then
@@ -65,11 +65,11 @@ Public Class OutputList
                 strH = astr(op03.INT_) + txtInputPosition
             End If
 
-            Dim strP As String = Space(7)
+            Dim strP As String = Space(LenOutInputPos)
             If i = mat.ml Then
                 ' The base layer label must be at most 7 Shift-JIS bytes, or Space gets a negative
                 ' count.
-                strP = Space(7 - System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(My.Resources.txtBaseLayer)) + My.Resources.txtBaseLayer
+                strP = Space(LenOutInputPos - System.Text.Encoding.GetEncoding("shift-jis").GetByteCount(My.Resources.txtBaseLayer)) + My.Resources.txtBaseLayer
             End If
 
             outLst += vbCrLf + strH + SetLineOfDepth(sum_h) + vbCrLf + strP + SetLastMatOfLayer(mat.layer(i), op02.Layer(i))
@@ -79,13 +79,11 @@ Public Class OutputList
 
     ' 深さの行を設定
     Private Function SetLineOfDepth(ByVal depth As Single) As String
-        Dim str1 As String = Space(1) + Format(depth, Fmt2Dec) + Space(1)
+        Dim depthText As String = Space(1) + Format(depth, Fmt2Dec) + Space(1)
         ' The depth text ends at index 19 of the separator. 12.5 gives " 12.50 ", 7 characters at
         ' indexes 13 to 19.
-        Dim startIndex As Integer = 19 - str1.Length + 1
-        Dim outStr As String = outLstSep.Remove(startIndex, str1.Length).Insert(startIndex, str1)
-
-        Return outStr
+        Dim startIndex As Integer = 19 - depthText.Length + 1
+        Return outLstSep.Remove(startIndex, depthText.Length).Insert(startIndex, depthText)
     End Function
 
     ' 指定層の最下端の情報をリストの設定
