@@ -32,9 +32,9 @@ Public Class DialogCurveChart
 
     Private Sub CurvePictureBox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles CurvePictureBox.Paint
 
-        Dim X_Factor, Y_Factor, Xdisp, Ydisp As Single
-        Dim curve1X, curve1Y, curve2Y As Single
-        Dim Y1Max, Y1Min, Y2Max, Y2Min, XMax, XMin As Single
+        Dim X_Factor, Y_Factor, Xdisp As Single
+        Dim curve1Y, curve2Y As Single
+        Dim Y1Max, Y1Min, Y2Max, XMax, XMin As Single
         Dim YOrdMax, YOrdMin, YMaxVal, YMinVal As Single
 
         Dim i As Integer

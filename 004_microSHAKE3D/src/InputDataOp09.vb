@@ -171,7 +171,6 @@ Public Class InputDataOp09
     '***************************************
     Private Sub InitializeOp09DataGrid(ByRef dgv As DataGridView, ByVal ML As Integer)
         Dim i As Integer
-        Dim cNo As Integer
         Dim rNo As Integer
 
         '### DataGridView内の文字列を消去
@@ -224,7 +223,6 @@ Public Class InputDataOp09
     Private Sub ShowDataOp09(ByRef dgv As DataGridView, ByVal op09() As Option09)
 
         Dim LL1 As Integer
-        Dim LT1 As Integer
         Dim d As Integer
 
         ' Index 0 is skipped because SetDataOp09 always leaves element 0 as an empty placeholder

@@ -135,7 +135,6 @@ Module ReadBinaryOutput
             Dim n As Integer
             Dim j As Integer
             Dim i As Integer
-            Dim l As Integer
 
             ' maxr grows by one before reading, so the entry stays even if this section then
             ' fails. maxr must not be Nothing.
