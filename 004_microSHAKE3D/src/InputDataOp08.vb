@@ -52,7 +52,6 @@ Public Class InputDataOp08
 		EditDataGridView.ClearDataGridView(Me.DataCurve)
 		Me.TextID.Text = Nothing
 		Me.ComboINTERP.SelectedIndex = -1
-		Me.ComboINTERP.SelectedIndex = -1
 		Me.ComboMEXTR.Items.Clear()
 
 		If Me.ListCurve.SelectedItems.Count = 0 Then
